@@ -1,0 +1,337 @@
+Imports System.IO
+Imports Microsoft.Win32
+
+Imports System.Diagnostics
+Imports System.ServiceProcess
+Imports System.ServiceProcess.ServiceController
+Imports System.Threading
+
+Partial Public Class KTU2
+	Inherits System.Windows.Forms.Form
+
+	''' <summary>
+	''' Disables the tool buttons while the antivirus runs or self-protection is on. Re-enables them
+	''' only when both are off. disabled makes each change happen once.
+	''' </summary>
+	Public Sub avp_not_running_check()
+		If AV_installed = 0 Then Exit Sub
+		Dim disabled As byte
+		While Me.Width <> 703
+			If kis_running = 1 Or settings.GetValue("EnableSelfProtection") = 1 Then
+				If disabled <> 1 Then
+					Button1.Enabled = False
+					Button2.Enabled = False
+					Button3.Enabled = False
+					Button4.Enabled = False
+					Button5.Enabled = False
+					Button6.Enabled = False
+					Button8.Enabled = False
+					Button9.Enabled = False
+					Button10.Enabled = False
+					Button11.Enabled = False
+					Button12.Enabled = False
+					Button13.Enabled = False
+					Button15.Enabled = False
+					Button21.Enabled = False
+					disabled = 1
+				End If
+			End If
+	
+			If kis_running = 0 And settings.GetValue("EnableSelfProtection") = 0 Then
+				If disabled <> 0 Then
+					Button1.Enabled = True
+					Button2.Enabled = True
+					Button3.Enabled = True
+					Button4.Enabled = True
+					Button5.Enabled = True
+					Button6.Enabled = True
+					Button8.Enabled = True
+					Button9.Enabled = True
+					Button10.Enabled = True
+					Button11.Enabled = True
+					Button12.Enabled = True
+					Button13.Enabled = True
+					Button15.Enabled = True
+					Button21.Enabled = True
+					disabled = 0
+				End If
+			End If
+			Thread.Sleep(1500)
+		End While
+	End Sub
+	''' <summary>
+	''' Polls every 2 s until the form width becomes 703. Two or more "avp" processes count as
+	''' running, exactly one as half running, none as not running. The log is written only when
+	''' kis_running changes.
+	''' </summary>
+	Public Sub do_work_get_process()
+		Dim check_proc, disabled As Short
+		Do Until Me.Width = 703
+			Dim theProcesses As Process() = Process.GetProcesses()
+			Dim theProcess As Process
+			
+			For Each theProcess In theProcesses
+				If theProcess.ProcessName.ToLower() = "avp" Then
+					check_proc += 1
+					' The count is cleared on reaching 2, so when the jump to skip happens,
+					' check_proc is 0 and the wait loop below runs only once.
+					If check_proc = 2 Then
+						check_proc = 0
+						If disabled <> 2 Then
+							Label17.Text = running
+							Label17.ForeColor = Color.Black
+								  
+							disabled = 2
+						End If
+						If kis_running = 0 Then
+							RichTextBox1.AppendText("***********************" & vbcr & running & vbcr & DateTime.Now & vbcr & vbcr)
+							' Log file number 1 is shared by every worker. write_to_file stays 1
+							' while it is open, and the other workers wait on it.
+							If File.Exists(ktu_root & "\logs.txt") = True Then
+								Do Until write_to_file <> 1
+									Thread.Sleep(1000)
+								Loop
+								write_to_file = 1
+								FileOpen(1, ktu_root & "\logs.txt", OpenMode.Append)
+							Else
+								FileOpen(1, ktu_root & "\logs.txt", OpenMode.Output)
+							End If
+							WriteLine(1, running & vbcr & DateTime.Now & vbcr & vbcr)
+							FileClose(1)
+						    
+							write_to_file = 0
+							kis_running = 1
+						End if
+						GoTo skip
+					End If
+				End If
+			Next theProcess
+			If check_proc < 1 Then
+				If Seven <> 0 Then
+					Label17.Text = not_running
+					Label17.ForeColor = Color.Red
+					disabled = 0
+				Else
+					Label17.Text = ""
+				End If
+				If kis_running = 1 Then
+					RichTextBox1.AppendText("***********************" & vbcr & not_running & vbcr & DateTime.Now & vbcr & vbcr)
+					If File.Exists(ktu_root & "\logs.txt") = True Then
+						Do Until write_to_file <> 1
+							Thread.Sleep(1000)
+						Loop
+						write_to_file = 1
+						FileOpen(1, ktu_root & "\logs.txt", OpenMode.Append)
+					Else
+						FileOpen(1, ktu_root & "\logs.txt", OpenMode.Output)
+					End If
+					WriteLine(1, not_running & vbcr & DateTime.Now & vbcr & vbcr)
+					FileClose(1)
+				   
+					write_to_file = 0
+				End If
+				kis_running = 0
+			End If
+skip:
+			' With exactly one "avp" found, this runs twice: once to report half running, and once
+			' more after check_proc is reset to 0.
+			Do
+				Thread.Sleep(2000)
+				If check_proc <> 1 Then Exit Do
+				check_proc = 0
+				Label17.Text = half_running
+				Label17.ForeColor = Color.DarkRed
+				disabled = 1
+				If kis_running = 0 Then
+					RichTextBox1.AppendText("***********************" & vbcr & half_running & vbcr & DateTime.Now & vbcr & vbcr)
+					If File.Exists(ktu_root & "\logs.txt") = True Then
+						Do Until write_to_file <> 1
+							Thread.Sleep(1000)
+						Loop
+						write_to_file = 1
+						FileOpen(1, ktu_root & "\logs.txt", OpenMode.Append)
+					Else
+						FileOpen(1, ktu_root & "\logs.txt", OpenMode.Output)
+					End If
+					WriteLine(1, half_running & vbcr & DateTime.Now & vbcr & vbcr)
+					FileClose(1)
+				    
+					write_to_file = 0
+					kis_running = 1
+				End If
+			Loop
+		Loop
+	End Sub
+	Public Sub dowork_sp()
+		' Turns off the cross-thread check for the whole form, so these worker threads can set
+		' control properties directly.
+		CheckForIllegalCrossThreadCalls = False
+		If AV_installed = 0 Then GoTo tray_check
+		' Starts from the current registry value, so the state already in place at startup is not
+		' logged as a change.
+		Dim old_SP_setting As Byte = CByte(settings.GetValue("EnableSelfProtection"))
+		' BootMode 0 is a normal boot. In any safe mode, self-protection is shown as disabled once
+		' and no polling loop runs.
+		Dim bootmodee As Short = CInt(System.Windows.Forms.SystemInformation.BootMode)
+		Select Case bootmodee
+			Case 0
+				Do Until Me.Width = 703
+					If AV_installed <> 0 Then
+						If settings.GetValue("EnableSelfProtection") = 1 Then
+							Label104.Text = SelfProtectionEnabled
+							If old_SP_setting = 0 Then
+								If File.Exists(ktu_root & "\logs.txt") = True Then
+									Do Until write_to_file <> 1
+										Thread.Sleep(1000)
+									Loop
+									write_to_file = 1
+									FileOpen(1, ktu_root & "\logs.txt", OpenMode.Append)
+								Else
+									FileOpen(1, ktu_root & "\logs.txt", OpenMode.Output)
+								End If
+								RichTextBox1.AppendText("***********************" & vbcr & SelfProtectionEnabled & vbcr & DateTime.Now & vbcr & vbcr)
+								WriteLine(1, SelfProtectionEnabled & vbcr & DateTime.Now & vbcr & vbcr)
+								FileClose(1)
+		    
+								write_to_file = 0
+							End If
+							Label104.ForeColor = Color.Black
+							old_SP_setting = 1
+						Else
+							Label104.Text = SelfProtectionDisabled
+							If old_SP_setting = 1 Then
+								If File.Exists(ktu_root & "\logs.txt") = True Then
+									Do Until write_to_file <> 1
+										Thread.Sleep(1000)
+									Loop
+									write_to_file = 1
+									FileOpen(1, ktu_root & "\logs.txt", OpenMode.Append)
+								Else
+									FileOpen(1, ktu_root & "\logs.txt", OpenMode.Output)
+								End If
+								RichTextBox1.AppendText("***********************" & vbcr & SelfProtectionDisabled & vbcr & DateTime.Now & vbcr & vbcr)
+								WriteLine(1, SelfProtectionDisabled & vbcr & DateTime.Now & vbcr & vbcr)
+								FileClose(1)
+		    
+								write_to_file = 0
+							End If
+							Label104.ForeColor = Color.Red
+							old_SP_setting = 0
+						End If
+					End If
+tray_check:
+					Thread.Sleep(2000)
+					If minimize_to_tray_on_startup=1 Then
+						' A local declared in a loop body without an initializer keeps its value
+						' between passes. The window is hidden only on the first pass.
+						Dim dowork_dt as long
+						
+						dowork_dt += 1
+						If dowork_dt = 1 Then
+							Me.Hide()
+							NotifyIcon1.Visible=True
+							tray=1
+						End If
+					End If
+				Loop
+			Case Else
+				Label50.Visible = True
+				Label104.Text = SelfProtectionDisabled
+		End Select
+	End Sub
+	Public Sub dowork_TraceRoot()
+	' Any failing statement, such as a missing TraceRoot folder or an unreadable dump, is skipped
+	' and the loop carries on.
+	On Error Resume Next
+	Dim avp_dt As Double = 10, avp_timer As Short = 7000, big7 As Double, big2 As Short
+10:
+		Do Until Me.Width =  703
+			' The first wait is 7 s. After any pass with no dumps, every later wait is 3 s.
+			Thread.Sleep(avp_timer)
+			file_names2 = Directory.GetFiles(TraceRoot, "*.dmp")
+			array_size2 = file_names2.Length
+			If array_size2 = 0 Then 
+				Label108.Text =  ""
+				Label107.Text =  ""
+				avp_timer =  3000
+				GoTo 10
+			End If
+			' big7 is declared outside the loop and is never reset, so each pass adds onto the
+			' previous total.
+			For c As Short = 1 To array_size2
+				big7 += FileLen(file_names2(c - 1))
+			Next
+			' Bytes become megabytes. Above 1024 MB the value is shown in gigabytes, truncated to
+			' two decimals: 1536 MB shows as 1.5 Gb, and 5.678 MB shows as 5.67 Mb.
+			big7 = big7 / 1024/ 1024
+			Dim big8 As Byte
+			If big7 > 1024 Then
+				big8 = 1
+				big7 = big7 / 1024
+				big7 = Int(big7 * 100) / 100
+			Else
+				big7 = Int(big7 * 100) / 100
+				big8 = 0
+			End If
+			Dim bigger As String = big7
+			Label108.Text =  AntivirusFail1
+			If big8 = 0 Then
+				Label107.Text =  AntivirusFail2 & " " & bigger & " " & "Mb"
+			Else
+				Label107.Text =  AntivirusFail2 & " " & bigger & " " & "Gb"
+			End If
+			Label108.ForeColor =  Color.Red
+			Label107.ForeColor =  Color.Red
+			big2 += 1
+			If tray = 0 Then
+				' Alerts on every second pass, and only while the window is not in the tray and
+				' big1 is 0.
+				If big2 / 2 - Int(big2 / 2) = 0 Then
+					big2 = 0
+					If big1 = 0 And tray = 0 Then 
+						If use_sound = 1 Then My.Computer.Audio.Play(ktu_root & "\skin\sound\pf_err.wav")
+						' Pulses the icon three times between 40 and 35 px. This blocks the thread
+						' for 6 s.
+						For a as short = 1 To 3
+							PictureBox2.Size  =  New Size(40, 40)
+							Thread.Sleep(1000)
+							PictureBox2.Size  =  New Size(35, 35)
+							Thread.Sleep(1000)
+						next
+					End If
+				End If
+			End If
+			If tray = 1 Then
+				avp_dt += 1
+				' avp_dt starts at 10, so the first balloon and log entry come after 691 passes
+				' and then every 701 passes.
+				If avp_dt / 701 - Int(avp_dt / 701) = 0 Then
+					avp_dt = 0
+					If big8 = 0 Then
+						NotifyIcon1.ShowBalloonTip(1000, ktu, AntivirusFail1 & vbcr & AntivirusFail2 & " " & bigger & " " & "Mb", ToolTipIcon.Warning)
+					Else
+						NotifyIcon1.ShowBalloonTip(1000, ktu, AntivirusFail1 & vbcr & AntivirusFail2 & " " & bigger & " " & "Gb", ToolTipIcon.Warning)
+					End If
+					Do Until write_to_file <> 1
+						Thread.Sleep(1000)
+					Loop
+					write_to_file = 1
+					If File.Exists(ktu_root & "\logs.txt")=True Then
+						FileOpen(1, ktu_root & "\logs.txt", OpenMode.Append)
+					Else
+						FileOpen(1, ktu_root & "\logs.txt", OpenMode.Output)
+					End If
+					If big8 = 0 Then
+						RichTextBox1.AppendText("***********************" & vbcr & AntivirusFail1 & vbcr & AntivirusFail2 & " " & bigger & " " & "Mb" & vbcr & DateTime.Now & vbcr & vbcr)
+						WriteLine(1, AntivirusFail1 & vbcr & AntivirusFail2 & " " & bigger & " " & "Mb" & vbcr & DateTime.Now & vbcr & vbcr)
+					Else
+						RichTextBox1.AppendText("***********************" & vbcr & AntivirusFail1 & vbcr & AntivirusFail2 & " " & bigger & " " & "Gb" & vbcr & DateTime.Now & vbcr & vbcr)
+						WriteLine(1, AntivirusFail1 & vbcr & AntivirusFail2 & " " & bigger & " " & "Gb" & vbcr & DateTime.Now & vbcr & vbcr)
+					End If
+					FileClose(1)
+					write_to_file = 0
+				End If
+			End If
+		Loop
+	End Sub
+End Class

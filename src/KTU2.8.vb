@@ -1,0 +1,463 @@
+Imports System.IO
+Imports System.Threading
+Imports Microsoft.Win32
+Imports System.ServiceProcess
+Imports System.Security.Principal
+
+Partial Public Class KTU2
+    Inherits System.Windows.Forms.Form
+
+    Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click '====== Localisation ======
+        ' Nothing to do when the requested language is already active. That is the
+        ' Ins_Localization value with English unchecked, or "en" with English checked.
+        If environment1.GetValue("Localization") = settings.GetValue("Ins_Localization") And RadioButton22.Checked = False Then
+            MessageBox.Show(NothingToDo, ktu, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+        If environment1.GetValue("Localization") = "en" And RadioButton22.Checked = True Then
+            MessageBox.Show(NothingToDo, ktu, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+        If RadioButton22.Checked = True Then
+            environment1.SetValue("Localization", "en")
+        Else
+            environment1.SetValue("Localization", settings.GetValue("Ins_Localization"))
+        End If
+        RichTextBox1.AppendText("***********************" & vbCr & "Localization" & vbCr & SettingsChanged & vbCr & SettingsChanged2 & vbCr & CStr(Date.Now) & vbCr & vbCr)
+        ' Output creates logs.txt on first use, and later entries append.
+        If IO.File.Exists(ktu_root & "\logs.txt") Then
+            ' write_to_file = 1 marks the log as held by another writer, and this polls once a
+            ' second until it is released. The flag is set only when the log already exists and is
+            ' cleared after FileClose.
+            Do While write_to_file = 1
+                Thread.Sleep(1000)
+            Loop
+            write_to_file = 1
+            FileOpen(1, ktu_root & "\logs.txt", OpenMode.Append)
+        Else
+            FileOpen(1, ktu_root & "\logs.txt", OpenMode.Output)
+        End If
+        Write(1, "Localization" & vbCr & SettingsChanged & vbCr & SettingsChanged2 & vbCr & CStr(Date.Now) & vbCr & vbCr)
+        FileClose(1)
+        write_to_file = 0
+        MessageBox.Show(SettingsChanged & vbCr & SettingsChanged2, ktu, MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
+    Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click
+        Dim Shellfun As String
+        Dim b As Short
+        ' avp.com is started by a relative name, so the working directory must be the product
+        ' folder first.
+        ChDir(ProductRoot)
+        Dim Shell_ As String = ComboBox3.SelectedItem
+        Shellfun = "avp.com trace ON file " + Shell_
+        On Error GoTo er2
+        a = Shell(Shellfun, AppWinStyle.Hide)
+        ' Shell returns the process id, so 0 means avp.com did not start. A missing file raises an
+        ' error and goes to er2.
+        If a = 0 Then
+            MessageBox.Show(error_traces_on, ktu, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            GoTo cont2
+        End If
+        ToolStripProgressBar1.Visible = True
+        ToolStripProgressBar1.Step = 1
+        ' This sentinel means no size limit, so starting tracing here drops any earlier size rule.
+        auto_turn_off_2 = 999999999999999999
+        SizeToTurnOff = 999999999999999999
+        ' Polls the registry flag up to 101 times at 50 ms, about 5 s, before reporting that
+        ' tracing did not start.
+        Do
+            traces_flag = TracesFile.GetValue("TraceFileEnable")
+            If traces_flag Then GoTo cont
+            b = b + 1
+            Thread.Sleep(50) : ToolStripProgressBar1.PerformStep()
+        Loop While b <= 100
+        b = 0
+        MessageBox.Show(error_traces_on, ktu, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        GoTo cont2
+cont:
+        ToolStripProgressBar1.Value = 0
+        ToolStripProgressBar1.Visible = False
+
+        If IO.File.Exists(ktu_root & "\logs.txt") Then
+            Do While write_to_file = 1
+                Thread.Sleep(1000)
+            Loop
+            write_to_file = 1
+            FileOpen(1, ktu_root & "\logs.txt", OpenMode.Append)
+        Else
+            FileOpen(1, ktu_root & "\logs.txt", OpenMode.Output)
+        End If
+        RichTextBox1.AppendText("***********************" & vbCr & logs_on & " " & Shell_ & " " & logs_on2 & vbCr & CStr(Date.Now) & vbCr & vbCr)
+        WriteLine(1, logs_on & " " & Shell_ & " " & logs_on2 & vbCr & CStr(Date.Now) & vbCr & vbCr)
+        FileClose(1)
+        write_to_file = 0
+        MessageBox.Show(logs_on & " " & Shell_ & " " & logs_on2, ktu, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Label58.Text = TraceFileEnable1 : Label58.ForeColor = Color.Red
+        GoTo cont2
+er2:
+        MessageBox.Show(file_not_found, ktu, MessageBoxButtons.OK, MessageBoxIcon.Error)
+cont2:
+        ' Every path, including the error path, ends here so the working directory returns to
+        ' ktu_root.
+        ChDir(ktu_root)
+    End Sub
+
+    Private Sub Label104_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label104.Click
+        On Error GoTo Shell1
+        If (My.Computer.Info.OSFullName & vbCrLf & "Version " & My.Computer.Info.OSVersion).ToLower Like "*vista*" = True Then
+        End If
+        ' Seven selects the settings page to open. 8 opens nothing, 7 opens SelfDefence and 6
+        ' opens Service. Any other value, or an error creating the COM object, falls through to
+        ' the prompt.
+        If Seven = 8 Then : Exit Sub : End If
+        If Seven = 7 Then
+            Dim idloader As Object
+            idloader = CreateObject("AVPGUI.Controller")
+            idloader.DoCommand("configure:SelfDefence")
+            Exit Sub
+        End If
+        If Seven = 6 Then
+            Dim idloader As Object
+            idloader = CreateObject("AVPGUI.Controller")
+            idloader.DoCommand("configure:Service")
+            Exit Sub
+        End If
+Shell1:
+        Dim c As Short
+        c = MessageBox.Show(AntivirusNotRunning1 & vbCr & AntivirusNotRunning2, ktu, MessageBoxButtons.YesNo, MessageBoxIcon.Error)
+        ' 6 is the Yes result of the dialog, and answering Yes starts avp.exe hidden.
+        If c = 6 Then
+            Shell(ProductRoot & "\avp.exe", AppWinStyle.Hide)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Endless monitor loop that wakes every 2.5 s and acts only while Show_traces_MSG = 1. With
+    ''' tracing on, the extra 2.5 s sleep at the end makes one cycle about 5 s.
+    ''' </summary>
+    Private Sub traces_on()
+        Dim b, c, d, dmp As Short
+        dmp = 100
+        While True
+            Thread.Sleep(2500)
+            If Show_traces_MSG = 1 Then
+                traces_flag = TracesFile.GetValue("TraceFileEnable")
+                If traces_flag = 1 Then
+                    ComboBox4.Enabled = True : ComboBox5.Enabled = True
+                    Button18.Size = New Size(60, 38)
+                    b = b + 1
+                    ' True only when b is a multiple of 12, so the sound and blink run on every
+                    ' 12th cycle while tracing is on. Each blink adds 6 s of sleep to that cycle.
+                    If b / 12 - Int(b / 12) = 0 Then
+                        b = 0
+                        If big1 = 0 Then
+                            ' Sound plays only outside the tray and only with use_sound = 1. The
+                            ' blink runs only when big1 = 0.
+                            If tray = 0 Then
+                                If use_sound = 1 Then My.Computer.Audio.Play(ktu_root & "\skin\sound\pf_err.wav")
+                            End If
+                            For oo As Short = 1 To 3
+                                PictureBox2.Size = New Size(40, 40)
+                                Thread.Sleep(1000)
+                                PictureBox2.Size = New Size(35, 35)
+                                Thread.Sleep(1000)
+                            Next
+                        End If
+                    End If
+                    tr = TracesFile.GetValue("TraceFileMaxLevel")
+                    Label58.Text = TraceFileEnable1
+                    Label59.Text = TraceFileEnable3 + " " + tr
+
+                    Label58.ForeColor = Color.Red
+                    Label59.ForeColor = Color.Red
+
+                    If SizeToTurnOff <> 0 Then
+                        ' Values above this are the no-size-limit sentinel, so no size is shown. A
+                        ' SizeToTurnOff of zero leaves the label as it is.
+                        If SizeToTurnOff > 99999999999 Then
+                            Label111.Text = ""
+                        Else
+                            Dim auto_turn_off_3 As String = SizeToTurnOff
+                            Label111.Text = TurnOffIfSizeMoreThat + " " + auto_turn_off_3 + " MB"
+                            ' Keeps auto_turn_off_2 in step with the size limit shown.
+                            auto_turn_off_2 = SizeToTurnOff
+                        End If
+                    End If
+
+                    Dim y, y2 As Short
+                    y = DateToTurnOff.Year
+                    y2 = Date.Now.Year
+
+                    ' Only a DateToTurnOff in the current year counts as a scheduled turn-off. Any
+                    ' other year, including an unset date, shows the always-on warning instead.
+                    If y - y2 = 0 Then
+                        Label111.Text = DateToTurnOff
+                        Label109.Text = TracesWillBeOff1
+                    Else
+                        Label109.Text = TraceFileEnable1
+                        Label109.ForeColor = Color.Red
+                        Label111.ForeColor = Color.Red
+
+                        If tray = 1 Then
+                            c = c + 1
+                            ' The tray balloon fires every dmp cycles, and dmp grows by 3 after
+                            ' each balloon up to 1000, so warnings thin out. At about 5 s per
+                            ' cycle the first comes after about 500 s and the next after 103
+                            ' cycles.
+                            If c / dmp - Int(c / dmp) = 0 Then
+                                c = 0
+                                dmp = dmp + 3
+                                If dmp > 1000 Then dmp = 1000
+                                If IO.File.Exists(ktu_root & "\logs.txt") Then
+                                    Do While write_to_file = 1
+                                        Thread.Sleep(1000)
+                                    Loop
+                                    write_to_file = 1
+                                    FileOpen(1, ktu_root & "\logs.txt", OpenMode.Append)
+                                Else
+                                    FileOpen(1, ktu_root & "\logs.txt", OpenMode.Output)
+                                End If
+                                NotifyIcon1.ShowBalloonTip(1000, ktu, TraceFileEnable1 + vbCr + TraceFileEnable4, ToolTipIcon.Warning)
+                                WriteLine(1, TraceFileEnable1 & vbCr & TraceFileEnable4 & vbCr & CStr(Date.Now) & vbCr & vbCr)
+                                RichTextBox1.AppendText("***********************" & vbCr & TraceFileEnable1 & vbCr & TraceFileEnable4 & vbCr & CStr(Date.Now) & vbCr & vbCr)
+                                FileClose(1)
+                                write_to_file = 0
+                            End If
+                        Else
+                            ' Outside the tray the warning is only logged, once every 30 cycles,
+                            ' about 150 s.
+                            d = d + 1
+                            If d / 30 - Int(d / 30) = 0 Then
+                                d = 0
+                                If IO.File.Exists(ktu_root & "\logs.txt") Then
+                                    Do While write_to_file = 1
+                                        Thread.Sleep(1000)
+                                    Loop
+                                    write_to_file = 1
+                                    FileOpen(1, ktu_root & "\logs.txt", OpenMode.Append)
+                                Else
+                                    FileOpen(1, ktu_root & "\logs.txt", OpenMode.Output)
+                                End If
+                                WriteLine(1, TraceFileEnable1 & vbCr & TraceFileEnable4 & vbCr & CStr(Date.Now) & vbCr & vbCr)
+                                RichTextBox1.AppendText("***********************" & vbCr & TraceFileEnable1 & vbCr & TraceFileEnable4 & vbCr & CStr(Date.Now) & vbCr & vbCr)
+                                FileClose(1)
+                                write_to_file = 0
+                            End If
+                        End If
+                    End If
+                    Label58.Visible = True
+                    Label59.Visible = True
+                    PictureBox2.Visible = True
+                    Thread.Sleep(2500)
+                Else
+                    Label58.Text = TraceFileEnable2 : Label58.ForeColor = Color.Black
+                    Label59.Text = ""
+                    Label109.Text = TraceFileEnable2 : Label109.ForeColor = Color.Black
+                    Label111.Text = ""
+                    ComboBox4.Enabled = False : ComboBox5.Enabled = False
+                    ' A zero size hides Button18 while tracing is off, and the tracing-on branch
+                    ' restores it to 60 x 38.
+                    Button18.Size = New Size(0, 0)
+                End If
+            End If
+        End While
+    End Sub
+
+    Private Sub Label108_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label108.MouseHover
+        dmp_files_tooltip()
+    End Sub
+
+    Private Sub Label108_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label107.Click, Label108.Click
+        Process.Start(TraceRoot)
+    End Sub
+
+    Private Sub Label107_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label107.MouseHover
+        dmp_files_tooltip()
+    End Sub
+
+    ''' <summary>
+    ''' Lists the dmp_files header, then the first array_size2 names of file_names2, one per line.
+    ''' file_names2 must hold at least that many entries, and with array_size2 = 0 only the header
+    ''' shows.
+    ''' </summary>
+    Public Sub dmp_files_tooltip()
+        Dim a As String = dmp_files
+        Dim b As Short
+        For b = 1 To array_size2
+            a = a + file_names2(b - 1) + Chr(13)
+        Next
+        ToolTip1.SetToolTip(Label108, a)
+        ToolTip1.SetToolTip(Label107, a)
+
+        ToolTip1.ToolTipTitle = tooltip_help
+        ToolTip1.ToolTipIcon = ToolTipIcon.Info
+
+    End Sub
+    Private Sub Label106_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label106.MouseHover
+        log_files_tooltip()
+    End Sub
+
+    Private Sub Label60_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label60.MouseHover
+        log_files_tooltip()
+    End Sub
+
+    Public Sub log_files_tooltip()
+        ToolTip1.SetToolTip(Label106, log_files)
+        ToolTip1.SetToolTip(Label60, log_files)
+
+        ToolTip1.ToolTipTitle = tooltip_help
+        ToolTip1.ToolTipIcon = ToolTipIcon.Info
+    End Sub
+    Private Sub Label106_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label60.Click, Label106.Click
+        Process.Start(TraceRoot)
+    End Sub
+
+    Private Sub Label71_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label71.Click
+        GroupBox22.Visible = False
+        GroupBox23.Visible = False
+        GroupBox25.Visible = True
+        Button17.Location = New Point(200, 188)
+        Label71.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Bold, GraphicsUnit.Point, CType(204, Byte))
+        Label70.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label72.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label68.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label8.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label7.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label6.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label12.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label13.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label14.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label3.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label4.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label5.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label9.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label10.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label11.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        ' With tracing off, only the RadioButton25 choice is offered, and it is preselected.
+        If TracesFile.GetValue("TraceFileEnable") = 0 Then
+            RadioButton20.Enabled = False
+            RadioButton19.Enabled = False
+            RadioButton25.Checked = True
+        Else
+            RadioButton20.Enabled = True
+            RadioButton19.Enabled = True
+            RadioButton20.Checked = True
+        End If
+    End Sub
+
+    Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button17.Click
+        Dim ShellFun As String
+        ChDir(ProductRoot)
+        ShellFun = "avp.com trace off"
+        On Error GoTo er3
+        ' The off command runs when a turn-off option is chosen or when an automatic turn-off is
+        ' in progress (auto_traces_turn_off = 1).
+        If RadioButton25.Checked = False Or auto_traces_turn_off = 1 Then
+            a = Shell(ShellFun, AppWinStyle.Hide)
+            If a = 0 Then GoTo er3
+            Thread.Sleep(2000)
+            Label111.Text = ""
+            reg_use_sound.SetValue("DateToTurnOff", "")
+            If IO.File.Exists(ktu_root & "\logs.txt") Then
+                Do While write_to_file = 1
+                    Thread.Sleep(1000)
+                Loop
+                write_to_file = 1
+                FileOpen(1, ktu_root & "\logs.txt", OpenMode.Append)
+            Else
+                FileOpen(1, ktu_root & "\logs.txt", OpenMode.Output)
+            End If
+            WriteLine(1, TracesOff & vbCr & CStr(Date.Now) & " " & a & vbCr & vbCr)
+            RichTextBox1.AppendText("***********************" & vbCr & TracesOff & vbCr & CStr(Date.Now) & " " & a & vbCr & vbCr)
+            FileClose(1)
+            write_to_file = 0
+            ' The confirmation box shows only for a manual turn-off. The automatic flag is reset
+            ' after one use.
+            If auto_traces_turn_off = 0 Then MessageBox.Show(TracesOff, ktu, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If auto_traces_turn_off = 1 Then auto_traces_turn_off = 0
+        End If
+
+        On Error GoTo er5
+        ' The trace folder opens for RadioButton19 or RadioButton25, even when no off command was
+        ' run.
+        If RadioButton19.Checked = True Or RadioButton25.Checked = True Then
+            Process.Start(TraceRoot)
+        End If
+        If RadioButton25.Checked = False Then
+            RadioButton20.Enabled = False
+            RadioButton19.Enabled = False
+            RadioButton25.Checked = True
+        End If
+        Label58.Text = TraceFileEnable1 : Label58.ForeColor = Color.Blue
+
+        GoTo cont2
+er3:
+        MessageBox.Show(file_not_found, ktu, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        GoTo cont2
+er5:
+        MessageBox.Show("unknown error", ktu, MessageBoxButtons.OK, MessageBoxIcon.Error)
+cont2:
+        ChDir(ktu_root)
+    End Sub
+
+    Private Sub Button18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button18.Click
+        auto_turn_off = ComboBox4.SelectedIndex
+        If auto_turn_off > 1 Then
+            auto_turn_off_2 = 999999999999999999
+        End If
+        ' Maps the ComboBox4 index to seconds. 0 or no selection gives 31536000 (365 days), the
+        ' no-time-limit value. 1 is 30 min, 2 to 6 are 1, 2, 3, 5 and 10 hours, and 7 is 24 hours.
+        If auto_turn_off < 1 Then auto_turn_off_1 = 31536000
+        If auto_turn_off = 1 Then auto_turn_off_1 = 1800
+        If auto_turn_off = 2 Then auto_turn_off_1 = 60 * 60
+        If auto_turn_off = 3 Then auto_turn_off_1 = 60 * 60 * 2
+        If auto_turn_off = 4 Then auto_turn_off_1 = 60 * 60 * 3
+        If auto_turn_off = 5 Then auto_turn_off_1 = 60 * 60 * 5
+        If auto_turn_off = 6 Then auto_turn_off_1 = 60 * 60 * 10
+        If auto_turn_off = 7 Then auto_turn_off_1 = 86400
+        DateNow = Date.Now
+        DateToTurnOff = DateNow.AddSeconds(auto_turn_off_1)
+        ' A time limit is stored as the absolute turn-off moment, and no limit stores an empty
+        ' string. For example, index 2 chosen at 10:00 stores 11:00.
+        If Not auto_turn_off_1 = 31536000 Then
+            RunIfTaskSkiped1_.SetValue("DateToTurnOff", DateToTurnOff)
+        Else
+            RunIfTaskSkiped1_.SetValue("DateToTurnOff", "")
+            Label111.Text = ""
+        End If
+
+        auto_turn_off1 = ComboBox5.SelectedIndex
+        If auto_turn_off1 > 1 Then
+            auto_turn_off_1 = 31536000
+        End If
+        ' Maps the ComboBox5 index to MB: 1 to 8 give 30, 50, 100, 150, 200, 300, 500 and 1000. 0
+        ' or no selection gives the no-limit sentinel, stored as an empty string. An index above 8
+        ' keeps the previous value.
+        If auto_turn_off1 < 1 Then auto_turn_off_2 = 999999999999999999
+        If auto_turn_off1 = 1 Then auto_turn_off_2 = 30
+        If auto_turn_off1 = 2 Then auto_turn_off_2 = 50
+        If auto_turn_off1 = 3 Then auto_turn_off_2 = 100
+        If auto_turn_off1 = 4 Then auto_turn_off_2 = 150
+        If auto_turn_off1 = 5 Then auto_turn_off_2 = 200
+        If auto_turn_off1 = 6 Then auto_turn_off_2 = 300
+        If auto_turn_off1 = 7 Then auto_turn_off_2 = 500
+        If auto_turn_off1 = 8 Then auto_turn_off_2 = 1000
+        SizeToTurnOff = auto_turn_off_2
+
+        Label109.Text = TracesWillBeOff1
+        Label111.Text = ComboBox5.SelectedItem
+        If Not auto_turn_off_2 = 999999999999999999 Then
+            RunIfTaskSkiped1_.SetValue("SizeToTurnOff", auto_turn_off_2)
+        Else
+            RunIfTaskSkiped1_.SetValue("SizeToTurnOff", "")
+            Label111.Text = ""
+        End If
+    End Sub
+
+    Private Sub TrayToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrayToolStripMenuItem.Click
+        closing_1 = 1
+        Me.Close()
+    End Sub
+
+End Class
