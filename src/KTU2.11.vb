@@ -14,7 +14,6 @@ Imports System.Drawing.Color
 Partial Public Class KTU2
     Inherits System.Windows.Forms.Form
 
-    Public rollback_done As Byte
 
     ''' <summary>
     ''' Measures CPU speed by timing a fixed busy loop here plus the seven DoWork_performance2 to 8

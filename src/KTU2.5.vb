@@ -8,7 +8,6 @@ Imports System.security.Cryptography
 Partial Public Class KTU2
     Inherits System.Windows.Forms.Form
 
-    Public old_kis As Byte
 
 
     ''' <summary>

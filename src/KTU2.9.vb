@@ -102,6 +102,41 @@ Partial Public Class KTU2
         Label49.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
     End Sub
 
+    ''' <summary>
+    ''' Shows the parser section (GroupBox28 under Label21) and hides every other group, placed and
+    ''' sized by k as traces_activate_menu does for the traces section.
+    ''' </summary>
+    Public Sub gsi_parser()
+        GroupBox28.Visible = True
+        GroupBox1.Visible = False
+        GroupBox2.Visible = False
+        GroupBox17.Visible = False
+        GroupBox18.Visible = False
+        GroupBox19.Visible = False
+        GroupBox20.Visible = False
+        GroupBox21.Visible = False
+        GroupBox22.Visible = False
+        GroupBox23.Visible = False
+        GroupBox25.Visible = False
+        GroupBox26.Visible = False
+        GroupBox27.Visible = False
+        GroupBox29.Visible = False
+        GroupBox28.Location = New System.Drawing.Point(-2, 256 * k)
+        Label2.Location = New System.Drawing.Point(3, 146 * k)
+        Label18.Location = New System.Drawing.Point(3, 168 * k)
+        Label19.Location = New System.Drawing.Point(3, 190 * k)
+        Label20.Location = New System.Drawing.Point(3, 209 * k)
+        Label21.Location = New System.Drawing.Point(3, 231 * k)
+        Label21.Font = New Font("Microsoft Sans Serif", 14.25 / k, FontStyle.Bold, GraphicsUnit.Point, CType(204, Byte))
+        Label1.Font = New Font("Microsoft Sans Serif", 12 / k, FontStyle.Bold, GraphicsUnit.Point, CType(204, Byte))
+        Label2.Font = New Font("Microsoft Sans Serif", 12 / k, FontStyle.Bold, GraphicsUnit.Point, CType(204, Byte))
+        Label18.Font = New Font("Microsoft Sans Serif", 12 / k, FontStyle.Bold, GraphicsUnit.Point, CType(204, Byte))
+        Label19.Font = New Font("Microsoft Sans Serif", 12 / k, FontStyle.Bold, GraphicsUnit.Point, CType(204, Byte))
+        Label20.Font = New Font("Microsoft Sans Serif", 12 / k, FontStyle.Bold, GraphicsUnit.Point, CType(204, Byte))
+        Label40.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label49.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+    End Sub
+
     Private Sub NotifyIcon1_BalloonTipClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles NotifyIcon1.BalloonTipClicked
         big_x()
     End Sub

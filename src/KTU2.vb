@@ -103,6 +103,35 @@ Partial Public Class KTU2
     Friend WithEvents Label50 As Label
 
 
+    Public Sub New()
+        InitializeComponent()
+        SOFTWARE = Registry.LocalMachine.OpenSubKey("SOFTWARE", True)
+        OS_patch = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion")
+        dpi_ = Registry.CurrentUser.OpenSubKey("Control Panel\Desktop")
+        environment1 = Registry.LocalMachine.OpenSubKey("SOFTWARE\KasperskyLab\AVP6\environment", True)
+        ' The program's own settings are all kept in the one key HKLM\SOFTWARE\KTU.
+        reg_use_animation = Registry.LocalMachine.CreateSubKey("SOFTWARE\KTU")
+        reg_check_security = reg_use_animation
+        reg_block_threats = reg_use_animation
+        reg_terminate_threats = reg_use_animation
+        reg_only_suspect = reg_use_animation
+        after_update = reg_use_animation
+        reg_color = reg_use_animation
+        reg_use_graphics = reg_use_animation
+        reg_use_sound = reg_use_animation
+        reg_minimize_to_tray_on_startup = reg_use_animation
+        delta = reg_use_animation
+        RunIfTaskSkiped1_ = reg_use_animation
+        copy_av_signat_ = reg_use_animation
+        copy_av_signat_dir = reg_use_animation
+        Show_traces_MSG_ = reg_use_animation
+        ktu_root = My.Application.Info.DirectoryPath
+        ktu = "KIS Tweak Util 2"
+        newThread_traces_ = New System.Threading.Thread(AddressOf traces_on)
+        AV_installed = 1
+    End Sub
+
+
     ''' <summary>
     ''' Because build is Shared, the application has one value for it. That value can be read
     ''' without an instance of KTU2 and is the same for every instance of the form.

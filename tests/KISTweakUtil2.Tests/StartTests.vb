@@ -1,0 +1,17 @@
+Public Class StartTests
+    <Fact>
+    Public Sub Without_a_suite_the_window_shows_the_not_installed_state()
+        Install("none")
+        Dim form = Start()
+        Assert.True(form.Visible)
+        Assert.Equal(0, form.Seven)
+        Assert.Equal(0, form.AV_installed)
+        Assert.False(form.Label1.Enabled)
+        Assert.False(form.Label20.Enabled)
+        Assert.True(form.Label21.Enabled)
+        Assert.True(form.GroupBox28.Visible)
+        Assert.Equal(Caption("AntivirusNotInstalled"), form.Label75.Text)
+        Assert.Equal(Caption("MainWindowTab1"), form.Label1.Text)
+        Stop_Program(form)
+    End Sub
+End Class
