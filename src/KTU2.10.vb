@@ -634,4 +634,90 @@ L0:
         Dim oThread_8 As New Thread(AddressOf DoWork_performance8)
         oThread_8.Start()
     End Sub
+
+    Private Sub Label21_Click(sender As System.Object, e As System.EventArgs) Handles Label21.Click
+        gsi_parser()
+    End Sub
+
+    ''' <summary>
+    ''' Shows GroupBox31 and sets gsi_ to 0, the file-versions twin of Label40_Click_1.
+    ''' </summary>
+    Private Sub Label49_Click(sender As System.Object, e As System.EventArgs) Handles Label49.Click
+        Label49.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Bold, GraphicsUnit.Point, CType(204, Byte))
+        Label40.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Button23.Location = New Point(200, 188)
+        GroupBox31.Visible = True
+        gsi_ = 0
+
+        Label48.Text = file_ver_text
+    End Sub
+
+    Private Sub Button23_Click(sender As System.Object, e As System.EventArgs) Handles Button23.Click
+        If gsi_ = 1 Then
+            Parser.Show()
+        Else
+            FileVersions.Show()
+        End If
+    End Sub
+
+    Private Sub Label49_MouseHover(sender As Object, e As EventArgs) Handles Label49.MouseHover, Label68.MouseHover, Label70.MouseHover, Label71.MouseHover, Label72.MouseHover
+        CType(sender, Label).ForeColor = Color.Aqua
+    End Sub
+
+    Private Sub Label49_MouseLeave(sender As Object, e As EventArgs) Handles Label49.MouseLeave, Label68.MouseLeave, Label70.MouseLeave, Label71.MouseLeave, Label72.MouseLeave
+        mouse_leave()
+    End Sub
+
+    Private Sub PictureBox2_Click(sender As Object, e As EventArgs) Handles PictureBox2.Click
+        big_x()
+    End Sub
+
+    ''' <summary>
+    ''' Toggles the height between y and 665, where KISTweakUtil2_Resize shows the performance test,
+    ''' and turns the arrow the way big_x turns PictureBox2's.
+    ''' </summary>
+    Private Sub PictureBox3_Click(sender As Object, e As EventArgs) Handles PictureBox3.Click
+        If Me.Height = 665 Then
+            Me.Height = y
+        Else
+            Me.Height = 665
+        End If
+        PictureBox3.Image.RotateFlip(RotateFlipType.Rotate180FlipNone)
+        PictureBox3.Refresh()
+    End Sub
+
+    Private Sub LinkLabel1_MouseHover(sender As Object, e As EventArgs) Handles LinkLabel1.MouseHover
+        ToolTip1.SetToolTip(LinkLabel1, linklabel1_tooltip)
+        ToolTip1.ToolTipTitle = tooltip_help
+        ToolTip1.ToolTipIcon = ToolTipIcon.Info
+    End Sub
+
+    Private Sub LinkLabel2_MouseHover(sender As Object, e As EventArgs) Handles LinkLabel2.MouseHover
+        ToolTip1.SetToolTip(LinkLabel2, linklabel1_av_core_tooltip)
+        ToolTip1.ToolTipTitle = tooltip_help
+        ToolTip1.ToolTipIcon = ToolTipIcon.Info
+    End Sub
+
+    ''' <summary>
+    ''' LinkLabel3 shows at most 52 characters of the report path; the tooltip shows all of it.
+    ''' </summary>
+    Private Sub LinkLabel3_MouseHover(sender As Object, e As EventArgs) Handles LinkLabel3.MouseHover
+        ToolTip1.SetToolTip(LinkLabel3, report)
+        ToolTip1.ToolTipTitle = tooltip_help
+        ToolTip1.ToolTipIcon = ToolTipIcon.Info
+    End Sub
+
+    Private Sub LinkLabel3_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
+        Process.Start(report)
+    End Sub
+
+    ''' <summary>
+    ''' Picks the custom folder of the Security Analyzer, which Button9 stores.
+    ''' </summary>
+    Private Sub Label46_Click(sender As Object, e As EventArgs) Handles Label46.Click
+        If FolderBrowserDialog2.ShowDialog() = DialogResult.OK Then
+            Label46.Text = FolderBrowserDialog2.SelectedPath
+        End If
+    End Sub
+
 End Class

@@ -517,4 +517,110 @@ Partial Public Class KTU2
 
     End Sub
 
+    Private Sub Label6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label6.Click
+        Button10.Location = New Point(200, 188)
+        GroupBox11.Visible = True
+        GroupBox7.Visible = False
+        GroupBox10.Visible = False
+        GroupBox12.Visible = False
+        GroupBox14.Visible = False
+        GroupBox15.Visible = False
+        GroupBox29.Visible = False
+        GroupBox3.Visible = False
+        GroupBox4.Visible = False
+        GroupBox5.Visible = False
+        GroupBox6.Visible = False
+        GroupBox8.Visible = False
+        GroupBox9.Visible = False
+        GroupBox16.Visible = False
+        Label8.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label7.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label6.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Bold, GraphicsUnit.Point, CType(204, Byte))
+        Label12.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label13.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label14.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label42.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        ' The boot-sector choice is kept under BootSectors in the settings key.
+        If settings.GetValue("BootSectors") = 1 Then
+            RadioButton14.Checked = True
+        Else
+            RadioButton13.Checked = True
+        End If
+    End Sub
+
+    Private Sub Label12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label12.Click
+        Button11.Location = New Point(200, 188)
+        GroupBox12.Visible = True
+        GroupBox7.Visible = False
+        GroupBox10.Visible = False
+        GroupBox11.Visible = False
+        GroupBox14.Visible = False
+        GroupBox15.Visible = False
+        GroupBox29.Visible = False
+        GroupBox3.Visible = False
+        GroupBox4.Visible = False
+        GroupBox5.Visible = False
+        GroupBox6.Visible = False
+        GroupBox8.Visible = False
+        GroupBox9.Visible = False
+        GroupBox16.Visible = False
+        Label8.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label7.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label6.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label12.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Bold, GraphicsUnit.Point, CType(204, Byte))
+        Label13.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label14.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label42.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+    End Sub
+
+    Private Sub Label13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label13.Click
+        Button12.Location = New Point(200, 188)
+        GroupBox14.Visible = True
+        GroupBox7.Visible = False
+        GroupBox10.Visible = False
+        GroupBox11.Visible = False
+        GroupBox12.Visible = False
+        GroupBox15.Visible = False
+        GroupBox29.Visible = False
+        GroupBox3.Visible = False
+        GroupBox4.Visible = False
+        GroupBox5.Visible = False
+        GroupBox6.Visible = False
+        GroupBox8.Visible = False
+        GroupBox9.Visible = False
+        GroupBox16.Visible = False
+        Label8.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label7.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label6.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label12.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label13.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Bold, GraphicsUnit.Point, CType(204, Byte))
+        Label14.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label42.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+    End Sub
+
+    Private Sub Label14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label14.Click
+        Button13.Location = New Point(200, 188)
+        GroupBox15.Visible = True
+        GroupBox7.Visible = False
+        GroupBox10.Visible = False
+        GroupBox11.Visible = False
+        GroupBox12.Visible = False
+        GroupBox14.Visible = False
+        GroupBox29.Visible = False
+        GroupBox3.Visible = False
+        GroupBox4.Visible = False
+        GroupBox5.Visible = False
+        GroupBox6.Visible = False
+        GroupBox8.Visible = False
+        GroupBox9.Visible = False
+        GroupBox16.Visible = False
+        Label8.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label7.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label6.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label12.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label13.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label14.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Bold, GraphicsUnit.Point, CType(204, Byte))
+        Label42.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+    End Sub
+
 End Class

@@ -460,4 +460,79 @@ cont2:
         Me.Close()
     End Sub
 
+    Private Sub Label70_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label70.Click
+        GroupBox22.Visible = False
+        GroupBox25.Visible = False
+        GroupBox23.Visible = True
+        Button14.Location = New Point(200, 188)
+        Label70.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Bold, GraphicsUnit.Point, CType(204, Byte))
+        Label71.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+    End Sub
+
+    Private Sub Label72_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label72.Click
+        GroupBox19.Visible = False
+        GroupBox20.Visible = True
+        Button15.Location = New Point(200, 188)
+        Label72.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Bold, GraphicsUnit.Point, CType(204, Byte))
+        Label68.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+    End Sub
+
+    Private Sub Label68_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label68.Click
+        GroupBox20.Visible = False
+        GroupBox19.Visible = True
+        Label68.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Bold, GraphicsUnit.Point, CType(204, Byte))
+        Label72.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+    End Sub
+
+    ''' <summary>
+    ''' English needs the suite's English files (its en folder). Without them the choice goes back to
+    ''' the language of the installation.
+    ''' </summary>
+    Private Sub RadioButton22_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton22.CheckedChanged
+        If RadioButton22.Checked = True And Not Directory.Exists(ProductRoot & "\en") Then
+            MessageBox.Show(LanguageSettingsSwithErrorMessage1 & vbCr & LanguageSettingsSwithErrorMessage2 & vbCr & LanguageSettingsSwithErrorMessage3 & vbCr & LanguageSettingsSwithErrorMessage4, ktu, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            RadioButton21.Checked = True
+        End If
+    End Sub
+
+    Private Sub Label19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label19.Click
+        traces_activate_menu()
+    End Sub
+
+    ''' <summary>
+    ''' Shows the localization section with its first page, GroupBox19, restacking the section
+    ''' labels as traces_activate_menu does.
+    ''' </summary>
+    Private Sub Label18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label18.Click
+        GroupBox17.Visible = True
+        GroupBox19.Visible = True
+        GroupBox1.Visible = False
+        GroupBox2.Visible = False
+        GroupBox18.Visible = False
+        GroupBox20.Visible = False
+        GroupBox21.Visible = False
+        GroupBox22.Visible = False
+        GroupBox23.Visible = False
+        GroupBox25.Visible = False
+        GroupBox26.Visible = False
+        GroupBox27.Visible = False
+        GroupBox28.Visible = False
+        GroupBox29.Visible = False
+        GroupBox31.Visible = False
+        GroupBox17.Location = New System.Drawing.Point(-2, 190 * k)
+        Label2.Location = New System.Drawing.Point(3, 146 * k)
+        Label18.Location = New System.Drawing.Point(3, 168 * k)
+        Label19.Location = New System.Drawing.Point(3, 245 * k)
+        Label20.Location = New System.Drawing.Point(3, 265 * k)
+        Label21.Location = New System.Drawing.Point(3, 285 * k)
+        Label18.Font = New Font("Microsoft Sans Serif", 14.25 / k, FontStyle.Bold, GraphicsUnit.Point, CType(204, Byte))
+        Label1.Font = New Font("Microsoft Sans Serif", 12 / k, FontStyle.Bold, GraphicsUnit.Point, CType(204, Byte))
+        Label2.Font = New Font("Microsoft Sans Serif", 12 / k, FontStyle.Bold, GraphicsUnit.Point, CType(204, Byte))
+        Label19.Font = New Font("Microsoft Sans Serif", 12 / k, FontStyle.Bold, GraphicsUnit.Point, CType(204, Byte))
+        Label20.Font = New Font("Microsoft Sans Serif", 12 / k, FontStyle.Bold, GraphicsUnit.Point, CType(204, Byte))
+        Label21.Font = New Font("Microsoft Sans Serif", 12 / k, FontStyle.Bold, GraphicsUnit.Point, CType(204, Byte))
+        Label68.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Bold, GraphicsUnit.Point, CType(204, Byte))
+        Label72.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+    End Sub
+
 End Class

@@ -64,6 +64,96 @@ Partial Public Class KTU2
     End Sub
 
     ''' <summary>
+    ''' Writes one value of the suite the way Button5_Click does: NothingToDo when the key holds it
+    ''' already, else SetValue, the RichTextBox1 entry, the logs.txt entry and the message, which is
+    ''' SettingsChanged unless another is given.
+    ''' </summary>
+    Sub apply_setting(ByVal key As RegistryKey, ByVal name As String, ByVal value As Object, Optional ByVal message As String = Nothing)
+        If key.GetValue(name) = value Then
+            MessageBox.Show(NothingToDo, ktu, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+        key.SetValue(name, value)
+        If message Is Nothing Then message = SettingsChanged & vbCr & SettingsChanged2
+        RichTextBox1.AppendText("***********************" & vbCr & name & vbCr & message & vbCr & DateTime.Now & vbCr & vbCr)
+        Do While write_to_file = 1
+            Thread.Sleep(1000)
+        Loop
+        write_to_file = 1
+        If File.Exists(ktu_root & "\logs.txt") = True Then
+            FileOpen(1, ktu_root & "\logs.txt", OpenMode.Append)
+        Else
+            FileOpen(1, ktu_root & "\logs.txt", OpenMode.Output)
+        End If
+        Write(1, name & vbCr & message & vbCr & DateTime.Now & vbCr & vbCr)
+        FileClose(1)
+        write_to_file = 0
+        MessageBox.Show(message, ktu, MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        apply_setting(settings, "BasesOutOfDatePeriod", If(RadioButton1.Checked, 1, 7))
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        apply_setting(settings, "QuarantineStartupScan", If(RadioButton3.Checked, 1, 0))
+    End Sub
+
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        apply_setting(settings, "BatterySafeLimit", CInt(ComboBox1.SelectedItem))
+    End Sub
+
+    ''' <summary>
+    ''' RadioButton5 marks a full scan as done now (seconds since 1970), unless one is recorded
+    ''' already; RadioButton6 clears the mark.
+    ''' </summary>
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+        Dim last_scan As Long = data.GetValue("LastSuccessfulFullScan")
+        If RadioButton5.Checked And last_scan = 0 Then last_scan = DateDiff(DateInterval.Second, #1/1/1970#, Date.UtcNow)
+        apply_setting(data, "LastSuccessfulFullScan", If(RadioButton6.Checked, 0, CInt(last_scan)))
+    End Sub
+
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
+        apply_setting(environment1, "Report", report, ReportStoreFolderChangeDone)
+        LinkLabel3.Text = Microsoft.VisualBasic.Left(report, 52)
+    End Sub
+
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
+        apply_setting(web_av, "AskPassword", If(RadioButton12.Checked, 1, 0))
+    End Sub
+
+    ''' <summary>
+    ''' The reverse of Label11_Click: a preset of ComboBox6, or Label46's folder for the custom entry.
+    ''' </summary>
+    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
+        apply_setting(Scan_Vulnerabilities, "ScanObjects", If(ComboBox6.SelectedIndex = 3, Label46.Text, ComboBox6.SelectedItem))
+    End Sub
+
+    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
+        apply_setting(settings, "BootSectors", If(RadioButton14.Checked, 1, 0))
+    End Sub
+
+    ''' <summary>
+    ''' One page for both monitors: the web value is written along with the file value.
+    ''' </summary>
+    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
+        If file_av.GetValue("ScanUnchangedObjects") = If(RadioButton15.Checked, 1, 0) Then
+            apply_setting(web_av, "ScanUnchangedObjects", If(RadioButton26.Checked, 1, 0))
+        Else
+            web_av.SetValue("ScanUnchangedObjects", If(RadioButton26.Checked, 1, 0))
+            apply_setting(file_av, "ScanUnchangedObjects", If(RadioButton15.Checked, 1, 0))
+        End If
+    End Sub
+
+    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
+        apply_setting(file_av, "EmulEnable", If(RadioButton18.Checked, 1, 0))
+    End Sub
+
+    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
+        apply_setting(file_av, "emulvalue", CInt(ComboBox2.SelectedItem))
+    End Sub
+
+    ''' <summary>
     ''' Shows the traces page and hides every other group. Positions are multiplied by k and fonts
     ''' divided by it. For example, k = 1.25 gives GroupBox18 at y = 260 and 12 / k = 9.6 pt labels.
     ''' </summary>
@@ -336,14 +426,14 @@ okay:       MessageBox.Show(AntivirusNotRunning1 & vbCr & AntivirusNotRunning2, 
     End Sub
     Public Sub bases_copy()
         ' copy_av_bases_ runs on a new STA thread whenever option 24 is checked or after_update_
-        ' is 1. The apartment state has to be set before Start. Otherwise copy_as_bases runs on
+        ' is 1. The apartment state has to be set before Start. Otherwise copy_av_bases_ runs on
         ' the calling thread and blocks it until it returns.
         If RadioButton24.Checked = True Or after_update_ = 1 Then
             Dim thr As New Thread(AddressOf copy_av_bases_)
             thr.ApartmentState = ApartmentState.STA
             thr.Start()
         Else
-            copy_as_bases()
+            copy_av_bases_()
         End If
     End Sub
 End Class

@@ -44,6 +44,14 @@ Public Module Program
         Pump(500)
     End Sub
 
+    ''' <summary>
+    ''' Raises a control's event as a user's click, hover or mouse-leave does.
+    ''' </summary>
+    Public Sub Raise(ByVal control As Control, Optional ByVal handler As String = "OnClick")
+        GetType(Control).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
+        Pump(300)
+    End Sub
+
     Public Sub Pump(ByVal milliseconds As Integer)
         Dim until As Date = Date.Now.AddMilliseconds(milliseconds)
         Do While Date.Now < until
@@ -60,13 +68,17 @@ Public Module Program
     End Sub
 
     ''' <summary>
-    ''' Closes every message box that is open, with Answer, and keeps its text.
+    ''' Closes every message box that is open, with Answer, and keeps its text; accepts a folder or
+    ''' file dialog.
     ''' </summary>
     Private Sub Answerer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Answerer.Tick
         For Each box As Form In Application.OpenForms.Cast(Of Form).ToList()
             If box.GetType().Name = "MessageBoxForm" Then
                 Messages.Add(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
                 box.DialogResult = Answer
+            ElseIf box.GetType().Namespace = "System.Windows.Forms" And box.Modal Then
+                ' A folder or file dialog keeps the path that the test set before it opened.
+                box.DialogResult = DialogResult.OK
             End If
         Next
     End Sub

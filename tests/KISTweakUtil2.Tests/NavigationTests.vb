@@ -1,0 +1,79 @@
+Public Class NavigationTests
+    <Fact>
+    Public Sub Each_section_label_shows_its_section()
+        Install("9")
+        Dim form = Start()
+        Dim sections As GroupBox() = {form.GroupBox1, form.GroupBox2, form.GroupBox17, form.GroupBox18, form.GroupBox26, form.GroupBox28}
+        Dim labels As Label() = {form.Label1, form.Label2, form.Label18, form.Label19, form.Label20, form.Label21}
+        For i As Integer = 0 To labels.Length - 1
+            Raise(labels(i))
+            For j As Integer = 0 To sections.Length - 1
+                Assert.Equal(i = j, sections(j).Visible)
+            Next
+        Next
+        Stop_Program(form)
+    End Sub
+
+    <Fact>
+    Public Sub Each_page_label_shows_its_page()
+        Install("9")
+        Dim form = Start()
+        Dim pages As New List(Of Tuple(Of Label, Label, GroupBox)) From {
+            Tuple.Create(form.Label2, form.Label6, form.GroupBox11), Tuple.Create(form.Label2, form.Label12, form.GroupBox12),
+            Tuple.Create(form.Label2, form.Label13, form.GroupBox14), Tuple.Create(form.Label2, form.Label14, form.GroupBox15),
+            Tuple.Create(form.Label18, form.Label72, form.GroupBox20), Tuple.Create(form.Label18, form.Label68, form.GroupBox19),
+            Tuple.Create(form.Label19, form.Label70, form.GroupBox23), Tuple.Create(form.Label19, form.Label71, form.GroupBox25),
+            Tuple.Create(form.Label21, form.Label49, form.GroupBox31)}
+        For Each page In pages
+            Raise(page.Item1)
+            Raise(page.Item2)
+            Assert.True(page.Item3.Visible, page.Item2.Name)
+            Assert.True(page.Item2.Font.Bold, page.Item2.Name)
+        Next
+        Assert.Equal(Caption("FileVersion_label_text"), form.Label48.Text)
+        Stop_Program(form)
+    End Sub
+
+    <Fact>
+    Public Sub Hover_turns_a_label_aqua_and_leaving_resets_it()
+        Install("9")
+        Dim form = Start()
+        Raise(form.Label49, "OnMouseHover")
+        Assert.Equal(Color.Aqua, form.Label49.ForeColor)
+        Raise(form.Label49, "OnMouseLeave")
+        Assert.Equal(Color.White, form.Label49.ForeColor)
+        Stop_Program(form)
+    End Sub
+
+    <Fact>
+    Public Sub Button23_opens_the_parser_or_the_file_versions()
+        Install("9")
+        Dim form = Start()
+        Raise(form.Label21)
+        Raise(form.Label49)
+        form.Button23.PerformClick()
+        Pump(500)
+        Assert.True(Global.KIS_Tweak_Util_2.My.MyProject.Forms.FileVersions.Visible)
+        Raise(form.Label40)
+        form.Button23.PerformClick()
+        Pump(500)
+        Assert.True(Global.KIS_Tweak_Util_2.My.MyProject.Forms.Parser.Visible)
+        Stop_Program(form)
+    End Sub
+
+    <Fact>
+    Public Sub The_side_and_bottom_panels_open_and_close()
+        Install("9")
+        Dim form = Start()
+        Raise(form.PictureBox2)
+        Assert.Equal(1002, form.Width)
+        Raise(form.PictureBox2)
+        Assert.Equal(702, form.Width)
+        Raise(form.PictureBox3)
+        Assert.Equal(665, form.Height)
+        Assert.True(form.GroupBox30.Visible)
+        Raise(form.PictureBox3)
+        Assert.False(form.GroupBox30.Visible)
+        Stop_Program(form)
+    End Sub
+End Class
