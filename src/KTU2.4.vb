@@ -71,7 +71,11 @@ Partial Public Class KTU2
 			Dim theProcess As Process
 			
 			For Each theProcess In theProcesses
-				If theProcess.ProcessName.ToLower() = "avp" Then
+				' Mono reads a process's name only when asked, and a process that has ended by then
+				' has none.
+				Dim process_name As String = ""
+				Try : process_name = theProcess.ProcessName.ToLower() : Catch ex As InvalidOperationException : End Try
+				If process_name = "avp" Then
 					check_proc += 1
 					' The count is cleared on reaching 2, so when the jump to skip happens,
 					' check_proc is 0 and the wait loop below runs only once.

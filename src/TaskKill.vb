@@ -13,7 +13,11 @@ Public Class TaskKill
     Sub list_processes()
         ListBox1.Items.Clear()
         For Each pr As Process In Process.GetProcesses()
-            ListBox1.Items.Add(pr.ProcessName & " (" & pr.Id & ")")
+            Try
+                ListBox1.Items.Add(pr.ProcessName & " (" & pr.Id & ")")
+            Catch ex As InvalidOperationException
+                ' The process ended while the list was made.
+            End Try
         Next
     End Sub
 

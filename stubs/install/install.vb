@@ -26,6 +26,16 @@ Public Module install
         End Select
     End Function
 
+    Private ReadOnly written As New List(Of RegistryKey)
+
+    ''' <summary>
+    ''' Opens or creates a key of HKLM (or of the given root) and keeps it for the flush at the end.
+    ''' </summary>
+    Private Function Key(ByVal name As String, Optional ByVal root As RegistryKey = Nothing) As RegistryKey
+        Key = If(root, Registry.LocalMachine).CreateSubKey(name)
+        written.Add(Key)
+    End Function
+
     ''' <summary>
     ''' Lays out Windows and, unless generation is "none", the suite. Returns the product folder,
     ''' or "" with no suite.
@@ -34,11 +44,11 @@ Public Module install
         Dim windows As String = Path.Combine(root, "Windows")
         Dim drivers As String = Path.Combine(windows, "system32", "drivers")
         Directory.CreateDirectory(drivers)
-        Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion").SetValue("SystemRoot", windows)
-        Registry.CurrentUser.CreateSubKey("Control Panel\Desktop").SetValue("LogPixels", 96)
-        If generation = "none" Then Return ""
+        Key("SOFTWARE\Microsoft\Windows NT\CurrentVersion").SetValue("SystemRoot", windows)
+        Key("Control Panel\Desktop", Registry.CurrentUser).SetValue("LogPixels", 96)
+        If generation = "none" Then Return Flush("")
 
-        Dim key As String = Suite_Key(generation)
+        Dim suite As String = Suite_Key(generation)
         Dim product_root As String = Path.Combine(root, "Program Files", "Suite " & generation)
         Dim data_root As String = Path.Combine(root, "ProgramData", "Suite " & generation)
         Dim trace_root As String = Path.Combine(root, "Trace")
@@ -70,7 +80,7 @@ Public Module install
         Directory.CreateDirectory(Path.Combine(data_root, "Report"))
         Directory.CreateDirectory(trace_root)
 
-        Dim environment As RegistryKey = Registry.LocalMachine.CreateSubKey(key & "\environment")
+        Dim environment As RegistryKey = Key(suite & "\environment")
         environment.SetValue("Build", 736)
         environment.SetValue("ProductRoot", product_root)
         environment.SetValue("dataroot", data_root)
@@ -81,13 +91,13 @@ Public Module install
         environment.SetValue("ProductVersion", generation & ".0.0.736")
         environment.SetValue("ProductType", "kis")
 
-        Dim settings As RegistryKey = Registry.LocalMachine.CreateSubKey(key & "\settings")
+        Dim settings As RegistryKey = Key(suite & "\settings")
         settings.SetValue("BasesOutOfDatePeriod", 7)
         settings.SetValue("QuarantineStartupScan", 1)
         settings.SetValue("BatterySafeLimit", 30)
         settings.SetValue("EnableSelfProtection", 0)
         settings.SetValue("Ins_Localization", "ru")
-        Dim data As RegistryKey = Registry.LocalMachine.CreateSubKey(key & "\data")
+        Dim data As RegistryKey = Key(suite & "\data")
         data.SetValue("LastSuccessfulFullScan", 0)
         data.SetValue("LastSuccessfulUpdate", 1797292800)
 
@@ -116,24 +126,36 @@ Public Module install
                 web_monitoring = "profiles\Antivirus\profiles\Web_Monitoring\profiles\httpscan\settings"
                 mail_monitoring = "profiles\Antivirus\profiles\Mail_Monitoring\settings"
         End Select
-        Registry.LocalMachine.CreateSubKey(key & "\" & file_monitoring).SetValue("AskPassword", 0)
-        Dim file_av As RegistryKey = Registry.LocalMachine.CreateSubKey(key & "\" & file_monitoring & "\0")
+        Key(suite & "\" & file_monitoring).SetValue("AskPassword", 0)
+        Dim file_av As RegistryKey = Key(suite & "\" & file_monitoring & "\0")
         file_av.SetValue("ScanUnchangedObjects", 1)
         file_av.SetValue("EmulEnable", 1)
         file_av.SetValue("emulvalue", 5)
-        Dim web_av As RegistryKey = Registry.LocalMachine.CreateSubKey(key & "\" & web_monitoring)
+        Dim web_av As RegistryKey = Key(suite & "\" & web_monitoring)
         web_av.SetValue("ScanUnchangedObjects", 0)
         web_av.SetValue("AskPassword", 0)
-        Registry.LocalMachine.CreateSubKey(key & "\" & mail_monitoring).SetValue("AskPassword", 0)
-        Dim trace As RegistryKey = Registry.LocalMachine.CreateSubKey(key & "\Trace\Default")
+        Key(suite & "\" & mail_monitoring).SetValue("AskPassword", 0)
+        Dim trace As RegistryKey = Key(suite & "\Trace\Default")
         trace.SetValue("TraceFileEnable", 0)
         trace.SetValue("TraceFileMaxLevel", 0)
         If generation <> "6" And generation <> "7" Then
-            Registry.LocalMachine.CreateSubKey(key & "\profiles\Rollback").SetValue("lastCompleted", 0)
+            Key(suite & "\profiles\Rollback").SetValue("lastCompleted", 0)
         End If
         If generation = "8" Or generation = "9" Then
-            Registry.LocalMachine.CreateSubKey(key & "\profiles\Scan_Vulnerabilities\settings\def\ScanObjects\0000").SetValue("ScanObjects", "%ProgramFiles%")
+            Key(suite & "\profiles\Scan_Vulnerabilities\settings\def\ScanObjects\0000").SetValue("ScanObjects", "%ProgramFiles%")
         End If
+        Return Flush(product_root)
+    End Function
+
+    ''' <summary>
+    ''' Mono writes registry values to disk a few seconds late; other processes (avp.com, the
+    ''' program) read them from there.
+    ''' </summary>
+    Private Function Flush(ByVal product_root As String) As String
+        For Each written_key As RegistryKey In written
+            written_key.Flush()
+        Next
+        written.Clear()
         Return product_root
     End Function
 

@@ -1,0 +1,86 @@
+Imports Microsoft.Win32
+
+Public Class TracesTests
+    ' Mono caches registry values per process, so the program does not see what avp.com writes:
+    ' the tests seed the suite's trace state before the start and check what avp.com leaves.
+    Private Function Trace_Key() As RegistryKey
+        Return Registry.LocalMachine.OpenSubKey("SOFTWARE\KasperskyLab\protected\AVP9\Trace\Default", True)
+    End Function
+
+    Private Function Trace_Root() As String
+        Return Path.Combine(Root, "Trace")
+    End Function
+
+    Private Sub Wait_For_Log(ByVal text As String)
+        Wait_For(Function() File.Exists("logs.txt") AndAlso File.ReadAllText("logs.txt").Contains(text), 30)
+        Assert.Contains(text, File.ReadAllText("logs.txt"))
+    End Sub
+
+    <Fact>
+    Public Sub Button14_turns_tracing_on_through_avp_com()
+        Install("9")
+        Dim form = Start()
+        Raise(form.Label19)
+        Raise(form.Label70)
+        form.ComboBox3.SelectedItem = "500"
+        form.Button14.PerformClick()
+        Wait_For(Function() Directory.GetFiles(Trace_Root(), "*.log").Length > 0)
+        Assert.Contains("trace level 500", File.ReadAllText(Directory.GetFiles(Trace_Root(), "*.log")(0)))
+        Stop_Program(form)
+    End Sub
+
+    <Fact>
+    Public Sub Button17_turns_tracing_off()
+        Install("9")
+        Trace_Key().SetValue("TraceFileEnable", 1)
+        Dim form = Start()
+        Raise(form.Label19)
+        Raise(form.Label71)
+        form.Button17.PerformClick()
+        Wait_For_Log(Caption("TracesOff"))
+        Stop_Program(form)
+    End Sub
+
+    <Fact>
+    Public Sub Button18_stores_the_time_and_size_limits()
+        Install("9")
+        Trace_Key().SetValue("TraceFileEnable", 1)
+        Dim form = Start()
+        form.ComboBox4.SelectedIndex = 2
+        form.ComboBox5.SelectedIndex = 3
+        form.Button18.PerformClick()
+        Pump(300)
+        Assert.Equal(100, form.RunIfTaskSkiped1_.GetValue("SizeToTurnOff"))
+        Assert.InRange(CDate(form.RunIfTaskSkiped1_.GetValue("DateToTurnOff")), Date.Now.AddMinutes(59), Date.Now.AddMinutes(61))
+        Stop_Program(form)
+    End Sub
+
+    <Fact>
+    Public Sub Tracing_past_its_size_limit_is_shown_and_turned_off()
+        Install("9")
+        Trace_Key().SetValue("TraceFileEnable", 1)
+        Trace_Key().SetValue("TraceFileMaxLevel", 500)
+        Dim ktu = Registry.LocalMachine.CreateSubKey("SOFTWARE\KTU")
+        ktu.SetValue("Show_traces_MSG", "1")
+        ktu.SetValue("SizeToTurnOff", 1)
+        ktu.SetValue("DateToTurnOff", Date.Now.AddDays(1))
+        File.WriteAllBytes(Path.Combine(Trace_Root(), "avp.1.log"), New Byte(2 * 1024 * 1024 - 1) {})
+        Dim form = Start()
+        Wait_For(Function() form.Label59.Text = Caption("TraceFileEnable3") & " 500")
+        Assert.Equal(Caption("TraceFileEnable3") & " 500", form.Label59.Text)
+        Assert.Equal(Caption("TraceFilesFound2") & " 2 Mb", form.Label60.Text)
+        Wait_For_Log(Caption("TracesAlreadyTurnedOff"))
+        Stop_Program(form)
+    End Sub
+
+    <Fact>
+    Public Sub Dump_files_are_shown_with_their_size()
+        Install("9")
+        File.WriteAllBytes(Path.Combine(Trace_Root(), "avp.1.dmp"), New Byte(3 * 1024 * 1024 - 1) {})
+        Dim form = Start()
+        Wait_For(Function() form.Label107.Text <> "")
+        Assert.Equal(Caption("AntivirusFail1"), form.Label108.Text)
+        Assert.Equal(Caption("AntivirusFail2") & " 3 Mb", form.Label107.Text)
+        Stop_Program(form)
+    End Sub
+End Class
