@@ -569,6 +569,7 @@ Partial Public Class KTU2
 
         Else
             ' Output mode creates logs.txt on the first detection. Later calls append.
+            fileNum = FreeFile()
             FileOpen(fileNum, ktu_root + "\logs.txt", OpenMode.Output)
 
         End If

@@ -56,8 +56,10 @@ Partial Public Class KTU2
         ' GetDevices returns kernel and file-system drivers and GetServices returns the other
         ' services. The two loops therefore see separate sets, and a driver is only caught by the
         ' device loop.
-        Dim arrDevices() As ServiceProcess.ServiceController
-        Dim arrServices() As ServiceProcess.ServiceController
+        ' Both start empty: where the lists cannot be had (GetDevices and GetServices throw on
+        ' Linux), the loops below then have nothing to look at.
+        Dim arrDevices() As ServiceProcess.ServiceController = {}
+        Dim arrServices() As ServiceProcess.ServiceController = {}
 
         'This array holds all the devices
         arrDevices = ServiceProcess.ServiceController.GetDevices()

@@ -49,8 +49,8 @@ Public Module install
         If generation = "none" Then Return Flush("")
 
         Dim suite As String = Suite_Key(generation)
-        Dim product_root As String = Path.Combine(root, "Program Files", "Suite " & generation)
-        Dim data_root As String = Path.Combine(root, "ProgramData", "Suite " & generation)
+        Dim product_root As String = Path.Combine(root, "ProgramFiles", "Suite" & generation)
+        Dim data_root As String = Path.Combine(root, "ProgramData", "Suite" & generation)
         Dim trace_root As String = Path.Combine(root, "Trace")
         Dim here As String = Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().Location)
 
@@ -71,10 +71,12 @@ Public Module install
         Directory.CreateDirectory(Path.Combine(data_root, "Data", "ru"))
         File.WriteAllText(Path.Combine(data_root, "Data", "updcfg.xml"), "<?xml version=""1.0""?><config><source>update</source></config>")
         File.WriteAllText(Path.Combine(data_root, "Data", "ru", "retr.dat"), "retr")
-        Directory.CreateDirectory(Path.Combine(data_root, "Bases", "stat"))
-        File.WriteAllText(Path.Combine(data_root, "Bases", "daily.avc"), "bases")
-        File.WriteAllText(Path.Combine(data_root, "Bases", "av-i386-0607g.xml"), "<?xml version=""1.0""?><BaseInfo RecordCount=""1250"" Date=""15122026""/>")
-        File.WriteAllText(Path.Combine(data_root, "Bases", "stat", If(generation = "8.1", "kdb.stt", "kdbi386.stt")), "1250;15122026")
+        Directory.CreateDirectory(Path.Combine(data_root, "bases", "stat"))
+        File.WriteAllText(Path.Combine(data_root, "bases", "daily.avc"), "bases")
+        File.WriteAllText(Path.Combine(data_root, "bases", "av-i386-0607g.xml"), "<?xml version=""1.0""?><BaseInfo RecordCount=""1250"" Date=""15122026""/>")
+        File.WriteAllText(Path.Combine(data_root, "bases", "stat", If(generation = "8.1", "kdb.stt", "kdbi386.stt")), "1250;15122026")
+        ' The program names this folder both bases and Bases, which Windows takes as one.
+        Process.Start("ln", "-s bases """ & Path.Combine(data_root, "Bases") & """").WaitForExit()
         Directory.CreateDirectory(Path.Combine(data_root, "Dskm"))
         File.WriteAllText(Path.Combine(data_root, "Dskm", "kavbase.dskm"), "dskm")
         Directory.CreateDirectory(Path.Combine(data_root, "Report"))

@@ -16,7 +16,7 @@ Public Class GenerationTests
         Assert.True(form.RadioButton27.Checked)
         Assert.True(form.RadioButton21.Checked)
         Assert.True(form.RadioButton7.Checked)
-        Assert.Equal(Path.Combine(Root, "ProgramData", "Suite " & generation) & "\Report", form.report)
+        Assert.Equal(Path.Combine(Root, "ProgramData", "Suite" & generation) & "\Report", form.report)
         Return form
     End Function
 

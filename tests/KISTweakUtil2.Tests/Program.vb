@@ -22,6 +22,18 @@ Public Module Program
     End Sub
 
     ''' <summary>
+    ''' Starts a process that Mono names name: a copy of its runtime, named so, running the suite
+    ''' stand-in's sleeping avp.exe.
+    ''' </summary>
+    Public Function Start_Named_Process(ByVal name As String) As Process
+        Dim host As String = Path.Combine(Root, name)
+        File.Copy(Process.GetCurrentProcess().MainModule.FileName, host)
+        Process.Start("chmod", "+x """ & host & """").WaitForExit()
+        Start_Named_Process = Process.Start(New ProcessStartInfo(host, """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "avp.exe") & """ service") With {.UseShellExecute = False})
+        Wait_For(Function() Process.GetProcesses().Any(Function(p) p.Id = Start_Named_Process.Id))
+    End Function
+
+    ''' <summary>
     ''' The main form as the program creates it: the default instance that OnCreateMainForm hands
     ''' to the application, shown, with Load run.
     ''' </summary>
@@ -69,14 +81,14 @@ Public Module Program
 
     ''' <summary>
     ''' Closes every message box that is open, with Answer, and keeps its text; accepts a folder or
-    ''' file dialog.
+    ''' file dialog or any other modal window.
     ''' </summary>
     Private Sub Answerer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Answerer.Tick
         For Each box As Form In Application.OpenForms.Cast(Of Form).ToList()
             If box.GetType().Name = "MessageBoxForm" Then
                 Messages.Add(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
                 box.DialogResult = Answer
-            ElseIf box.GetType().Namespace = "System.Windows.Forms" And box.Modal Then
+            ElseIf box.Modal Then
                 ' A folder or file dialog keeps the path that the test set before it opened.
                 box.DialogResult = DialogResult.OK
             End If
