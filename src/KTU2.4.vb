@@ -232,7 +232,9 @@ tray_check:
 						
 						dowork_dt += 1
 						If dowork_dt = 1 Then
-							Me.Hide()
+							' The window's own thread hides it: hidden from this one, Mono's X11 driver
+							' waits forever for the window to unmap.
+							Me.Invoke(New MethodInvoker(AddressOf Me.Hide))
 							NotifyIcon1.Visible=True
 							tray=1
 						End If

@@ -60,7 +60,7 @@ Public Module Program
     ''' Raises a control's event as a user's click, hover or mouse-leave does.
     ''' </summary>
     Public Sub Raise(ByVal control As Control, Optional ByVal handler As String = "OnClick")
-        GetType(Control).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
+        control.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {GetType(EventArgs)}, Nothing).Invoke(control, {EventArgs.Empty})
         Pump(300)
     End Sub
 
