@@ -28,8 +28,7 @@ Public Class BasesTests
         form.Button16.PerformClick()
         Assert_Copy(copy)
         Assert.Equal("1250", form.delta.GetValue("delta"))
-        Wait_For(Function() File.ReadAllText("logs.txt").Contains(Caption("BasesCopyDone1")))
-        Assert.Contains(Caption("BasesCopyDone1"), File.ReadAllText("logs.txt"))
+        Wait_For_Log(Caption("BasesCopyDone1"))
         Directory.Delete(copy, True)
         Stop_Program(form)
     End Sub
@@ -48,7 +47,6 @@ Public Class BasesTests
         ktu.Flush()
         Dim form = Start()
         Assert_Copy(Path.Combine(planned, "copy_of_bases"))
-        Console.WriteLine("DBG[" & form.RichTextBox1.Text.Replace(vbCr, "|") & "]")
         Assert.Contains(Caption("BasesDelta1") & " 50", form.RichTextBox1.Text)
         Stop_Program(form)
     End Sub

@@ -80,6 +80,14 @@ Public Module Program
     End Sub
 
     ''' <summary>
+    ''' Waits until the program's logs.txt holds text.
+    ''' </summary>
+    Public Sub Wait_For_Log(ByVal text As String)
+        Wait_For(Function() File.Exists("logs.txt") AndAlso File.ReadAllText("logs.txt").Contains(text), 30)
+        Assert.Contains(text, File.ReadAllText("logs.txt"))
+    End Sub
+
+    ''' <summary>
     ''' Closes every message box that is open, with Answer, and keeps its text; accepts a folder or
     ''' file dialog or any other modal window.
     ''' </summary>

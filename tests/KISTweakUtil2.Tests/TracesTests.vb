@@ -11,11 +11,6 @@ Public Class TracesTests
         Return Path.Combine(Root, "Trace")
     End Function
 
-    Private Sub Wait_For_Log(ByVal text As String)
-        Wait_For(Function() File.Exists("logs.txt") AndAlso File.ReadAllText("logs.txt").Contains(text), 30)
-        Assert.Contains(text, File.ReadAllText("logs.txt"))
-    End Sub
-
     <Fact>
     Public Sub Button14_turns_tracing_on_through_avp_com()
         Install("9")
