@@ -34,7 +34,9 @@ Public NotInheritable Class AboutBox1
 
         ' Replaces the assembly description set just above with fixed credits text.
         Me.TextBoxDescription.Text = "KIS Tweak Util - is a free little tweaking utilities. Designed for Kaspersky AntiVirus series 8. Special thanks to Tester One aka HELPER, Tester Two, Tester Three, Tester Four, Tester Five, Tester Six (English translation), Tester Seven, Tester Eight, Tester Nine, Tester Ten (Russian help), Tester Eleven, Tester Twelve (Polish translation), Tester Thirteen (Bulgarian translation), Tester Fourteen, and other KIS/KAV developers and testers."
-        LogoPictureBox.Load(KTU2.ktu_root + "\skin\Images\KTU.png")
+        ' Read through the file system rather than PictureBox.Load: under Mono, Image.FromFile hands the
+        ' path to libgdiplus, which finds no file behind a path with backslashes.
+        LogoPictureBox.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(KTU2.ktu_root + "\skin\Images\KTU.png")))
         ' Turns the loaded logo a quarter turn; its cell is 149 wide by 274 high.
         LogoPictureBox.Image.RotateFlip(Drawing.RotateFlipType.Rotate270FlipNone)
     End Sub

@@ -348,6 +348,9 @@ Partial Public Class KTU2
             Me.Width = 703
             help.Kill()
             newThread_traces_.Abort()
+            ' Mono keeps a NotifyIcon out of its container, so Dispose does not reach it, and a shown
+            ' tray icon left to its finalizer stops the process from ending.
+            NotifyIcon1.Dispose()
             Me.Dispose()
         End If
         If e.CloseReason = CloseReason.WindowsShutDown Then

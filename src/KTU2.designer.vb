@@ -961,6 +961,7 @@ Partial Class KTU2
         'ToolTip1
         '
         Me.ToolTip1.AutomaticDelay = 0
+        Me.ToolTip1.AutoPopDelay = 5000
         Me.ToolTip1.BackColor = System.Drawing.Color.Teal
         Me.ToolTip1.IsBalloon = True
         '

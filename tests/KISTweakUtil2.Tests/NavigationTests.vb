@@ -46,6 +46,22 @@ Public Class NavigationTests
     End Sub
 
     <Fact>
+    Public Sub Resting_on_a_link_shows_its_tooltip_and_the_program_goes_on()
+        Install("9")
+        Dim form = Start()
+        Raise(form.Label2)
+        Raise(form.Label13)
+        ' Without a window manager no window is active, and Mono shows tooltips for the active one only.
+        form.ToolTip1.ShowAlways = True
+        Raise(form.LinkLabel1, "OnMouseHover")
+        Raise(form.LinkLabel1, "OnMouseEnter")
+        Pump(1000)
+        Assert.Equal(form.linklabel1_tooltip, form.ToolTip1.GetToolTip(form.LinkLabel1))
+        Assert.True(form.Visible)
+        Stop_Program(form)
+    End Sub
+
+    <Fact>
     Public Sub Button23_opens_the_parser_or_the_file_versions()
         Install("9")
         Dim form = Start()

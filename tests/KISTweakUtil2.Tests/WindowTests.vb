@@ -65,7 +65,10 @@ Public Class WindowTests
         Pump(300)
         Assert.False(about.Visible)
         Raise(form.About)
+        about = Global.KIS_Tweak_Util_2.My.MyProject.Forms.AboutBox1
         Assert.StartsWith("Version ", about.LabelVersion.Text)
+        Assert.NotNull(about.LogoPictureBox.Image)
+        Assert.True(form.Visible)
         Stop_Program(form)
     End Sub
 
@@ -77,6 +80,7 @@ Public Class WindowTests
         Pump(300)
         Assert.False(form.Visible)
         Assert.True(form.NotifyIcon1.Visible)
+        Assert.NotNull(form.NotifyIcon1.Icon)
         Raise(form, "OnDoubleClick")
         Assert.True(form.Visible)
         Raise(form, "OnDoubleClick")
@@ -84,6 +88,7 @@ Public Class WindowTests
         form.TrayToolStripMenuItem.PerformClick()
         Pump(300)
         Assert.True(form.IsDisposed)
+        Assert.Null(form.NotifyIcon1.Icon)
     End Sub
 
     <Fact>
