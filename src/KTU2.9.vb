@@ -211,6 +211,10 @@ Partial Public Class KTU2
         GroupBox26.Visible = False
         GroupBox27.Visible = False
         GroupBox29.Visible = False
+        ' Reports has no page until one of its labels is picked: no page of another section stays.
+        For Each page As GroupBox In {GroupBox3, GroupBox4, GroupBox5, GroupBox6, GroupBox7, GroupBox8, GroupBox9, GroupBox10, GroupBox11, GroupBox12, GroupBox13, GroupBox14, GroupBox15, GroupBox16}
+            page.Visible = False
+        Next
         GroupBox28.Location = New System.Drawing.Point(-2, 256 * k)
         Label2.Location = New System.Drawing.Point(3, 146 * k)
         Label18.Location = New System.Drawing.Point(3, 168 * k)

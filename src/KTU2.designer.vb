@@ -818,9 +818,9 @@ Partial Class KTU2
         Me.GroupBox12.Controls.Add(Me.Panel1)
         Me.GroupBox12.Controls.Add(Me.RadioButton26)
         Me.GroupBox12.Controls.Add(Me.RadioButton27)
+        Me.GroupBox12.Controls.Add(Me.Button11)
         Me.GroupBox12.Controls.Add(Me.Label41)
         Me.GroupBox12.Controls.Add(Me.Label43)
-        Me.GroupBox12.Controls.Add(Me.Button11)
         resources.ApplyResources(Me.GroupBox12, "GroupBox12")
         Me.GroupBox12.Name = "GroupBox12"
         Me.GroupBox12.TabStop = False

@@ -10,7 +10,13 @@ Public Class NavigationTests
             For j As Integer = 0 To sections.Length - 1
                 Assert.Equal(i = j, sections(j).Visible)
             Next
+            ' The picked section's heading is drawn larger, and a label lower than its font shows nothing.
+            Assert.True(labels(i).Height >= labels(i).Font.Height, labels(i).Name)
         Next
+        Raise(form.Label2)
+        Raise(form.Label12)
+        Raise(form.Label21)
+        Assert.False(form.GroupBox12.Visible)
         Stop_Program(form)
     End Sub
 
@@ -23,12 +29,18 @@ Public Class NavigationTests
             Tuple.Create(form.Label2, form.Label13, form.GroupBox14), Tuple.Create(form.Label2, form.Label14, form.GroupBox15),
             Tuple.Create(form.Label18, form.Label72, form.GroupBox20), Tuple.Create(form.Label18, form.Label68, form.GroupBox19),
             Tuple.Create(form.Label19, form.Label70, form.GroupBox23), Tuple.Create(form.Label19, form.Label71, form.GroupBox25),
-            Tuple.Create(form.Label21, form.Label49, form.GroupBox31)}
+            Tuple.Create(form.Label21, form.Label49, form.GroupBox31), Tuple.Create(form.Label2, form.Label42, form.GroupBox29),
+            Tuple.Create(form.Label20, form.Label22, form.GroupBox21)}
         For Each page In pages
             Raise(page.Item1)
             Raise(page.Item2)
             Assert.True(page.Item3.Visible, page.Item2.Name)
             Assert.True(page.Item2.Font.Bold, page.Item2.Name)
+            ' The page's button has a caption and is the control that a click on it reaches.
+            For Each button In page.Item3.Controls.OfType(Of Button)().Where(Function(b) b.Visible AndAlso b.Width > 0)
+                Assert.NotEqual("", button.Text)
+                Assert.Same(button, page.Item3.GetChildAtPoint(New Point(button.Left + button.Width \ 2, button.Top + button.Height \ 2)))
+            Next
         Next
         Assert.Equal(Caption("FileVersion_label_text"), form.Label48.Text)
         Stop_Program(form)
@@ -81,6 +93,9 @@ Public Class NavigationTests
     Public Sub The_side_and_bottom_panels_open_and_close()
         Install("9")
         Dim form = Start()
+        For Each arrow In {form.PictureBox2, form.PictureBox3}
+            Assert.Same(arrow, form.GetChildAtPoint(New Point(arrow.Left + arrow.Width \ 2, arrow.Top + arrow.Height \ 2)))
+        Next
         Raise(form.PictureBox2)
         Assert.Equal(1002, form.Width)
         Raise(form.PictureBox2)

@@ -40,7 +40,11 @@ Public Class TracesTests
     Public Sub Button18_stores_the_time_and_size_limits()
         Install("9")
         Trace_Key().SetValue("TraceFileEnable", 1)
+        Registry.LocalMachine.CreateSubKey("SOFTWARE\KTU").SetValue("Show_traces_MSG", "1")
         Dim form = Start()
+        Wait_For(Function() form.Button18.Width > 0)
+        Assert.Same(form.Button18, form.GroupBox24.GetChildAtPoint(New Point(form.Button18.Left + 5, form.Button18.Top + 5)))
+        Assert.NotEqual("", form.Button18.Text)
         form.ComboBox4.SelectedIndex = 2
         form.ComboBox5.SelectedIndex = 3
         form.Button18.PerformClick()
@@ -64,6 +68,7 @@ Public Class TracesTests
         Wait_For(Function() form.Label59.Text = Caption("TraceFileEnable3") & " 500")
         Assert.Equal(Caption("TraceFileEnable3") & " 500", form.Label59.Text)
         Assert.Equal(Caption("TraceFilesFound2") & " 2 Mb", form.Label60.Text)
+        Assert.True(form.Label106.Top < form.Label60.Top)
         Wait_For_Log(Caption("TracesAlreadyTurnedOff"))
         Stop_Program(form)
     End Sub
@@ -76,6 +81,7 @@ Public Class TracesTests
         Wait_For(Function() form.Label107.Text <> "")
         Assert.Equal(Caption("AntivirusFail1"), form.Label108.Text)
         Assert.Equal(Caption("AntivirusFail2") & " 3 Mb", form.Label107.Text)
+        Assert.True(form.Label108.Top < form.Label107.Top)
         Stop_Program(form)
     End Sub
 End Class
