@@ -712,6 +712,14 @@ L0:
     End Sub
 
     ''' <summary>
+    ''' The user's choice of the custom entry ("Other folder...") shows Label46 and asks for the folder.
+    ''' </summary>
+    Private Sub ComboBox6_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles ComboBox6.SelectionChangeCommitted
+        Label46.Visible = ComboBox6.SelectedIndex = 3
+        If Label46.Visible Then Label46_Click(sender, e)
+    End Sub
+
+    ''' <summary>
     ''' Picks the custom folder of the Security Analyzer, which Button9 stores.
     ''' </summary>
     Private Sub Label46_Click(sender As Object, e As EventArgs) Handles Label46.Click

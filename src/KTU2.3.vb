@@ -1806,6 +1806,8 @@ Partial Public Class KTU2
         ' DateToTurnOff and SizeToTurnOff are stored in the same registry key as
         ' minimize_to_tray_on_startup.
         DateToTurnOff = reg_minimize_to_tray_on_startup.GetValue("DateToTurnOff")
+        ' An empty value is Button18's no-time-limit choice, which it counts as 365 days from now.
+        If DateToTurnOff = Date.MinValue Then DateToTurnOff = Date.Now.AddSeconds(31536000)
         SizeToTurnOff = reg_minimize_to_tray_on_startup.GetValue("SizeToTurnOff")
 
         pr_loc = environment1.GetValue("Localization")

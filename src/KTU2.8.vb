@@ -488,7 +488,11 @@ cont2:
     ''' English needs the suite's English files (its en folder). Without them the choice goes back to
     ''' the language of the installation.
     ''' </summary>
-    Private Sub RadioButton22_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton22.CheckedChanged
+    ''' <summary>
+    ''' Runs on the user's choice only (a click or the arrow keys), not when read_AV_settings checks
+    ''' RadioButton22 at the start.
+    ''' </summary>
+    Private Sub RadioButton22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton22.Click
         If RadioButton22.Checked = True And Not Directory.Exists(ProductRoot & "\en") Then
             MessageBox.Show(LanguageSettingsSwithErrorMessage1 & vbCr & LanguageSettingsSwithErrorMessage2 & vbCr & LanguageSettingsSwithErrorMessage3 & vbCr & LanguageSettingsSwithErrorMessage4, ktu, MessageBoxButtons.OK, MessageBoxIcon.Error)
             RadioButton21.Checked = True

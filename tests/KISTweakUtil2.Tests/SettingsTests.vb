@@ -1,3 +1,5 @@
+Imports Microsoft.Win32
+
 Public Class SettingsTests
     ' The values are read back through the program's own keys: Mono caches a key's values per
     ' handle of each path spelling, and the program opens some keys with a trailing backslash.
@@ -76,9 +78,10 @@ Public Class SettingsTests
         Assert.Equal(Caption("ReportStoreFolderChangeDone"), Messages.Last())
         Assert.Equal(folder.Substring(0, 52), form.LinkLabel3.Text)
         Raise(form.Label11)
-        form.ComboBox6.SelectedIndex = 3
         form.FolderBrowserDialog2.SelectedPath = folder
-        Raise(form.Label46)
+        form.ComboBox6.SelectedIndex = 3
+        Raise(form.ComboBox6, "OnSelectionChangeCommitted")
+        Assert.True(form.Label46.Visible)
         form.Button9.PerformClick()
         Pump(300)
         Assert.Equal(folder, form.Scan_Vulnerabilities.GetValue("ScanObjects"))
@@ -91,15 +94,25 @@ Public Class SettingsTests
         Dim form = Start()
         Raise(form.Label18)
         Raise(form.Label72)
-        form.RadioButton22.Checked = True
-        Pump(300)
+        Raise(form.RadioButton22)
         Assert.True(form.RadioButton21.Checked)
         Assert.StartsWith(Caption("LanguageSettingsSwithErrorMessage1"), Messages.Last())
         Directory.CreateDirectory(Path.Combine(ProductRoot, "en"))
-        form.RadioButton22.Checked = True
+        Raise(form.RadioButton22)
         form.Button15.PerformClick()
         Pump(300)
         Assert.Equal("en", form.environment1.GetValue("Localization"))
+        Stop_Program(form)
+    End Sub
+
+    <Fact>
+    Public Sub A_suite_in_English_starts_on_the_English_choice()
+        Install("9")
+        Directory.CreateDirectory(Path.Combine(ProductRoot, "en"))
+        Registry.LocalMachine.OpenSubKey("SOFTWARE\KasperskyLab\protected\AVP9\environment", True).SetValue("Localization", "en")
+        Dim form = Start()
+        Assert.True(form.RadioButton22.Checked)
+        Assert.Empty(Messages)
         Stop_Program(form)
     End Sub
 End Class

@@ -84,4 +84,16 @@ Public Class TracesTests
         Assert.True(form.Label108.Top < form.Label107.Top)
         Stop_Program(form)
     End Sub
+
+    <Fact>
+    Public Sub Without_a_stored_time_limit_tracing_stays_on()
+        Install("9")
+        Trace_Key().SetValue("TraceFileEnable", 1)
+        Registry.LocalMachine.CreateSubKey("SOFTWARE\KTU").SetValue("Show_traces_MSG", "1")
+        File.WriteAllBytes(Path.Combine(Trace_Root(), "avp.1.log"), New Byte(1023) {})
+        Dim form = Start()
+        Pump(12000)
+        Assert.DoesNotContain(Caption("TracesAlreadyTurnedOff"), form.RichTextBox1.Text)
+        Stop_Program(form)
+    End Sub
 End Class
