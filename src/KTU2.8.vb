@@ -487,8 +487,6 @@ cont2:
     ''' <summary>
     ''' English needs the suite's English files (its en folder). Without them the choice goes back to
     ''' the language of the installation.
-    ''' </summary>
-    ''' <summary>
     ''' Runs on the user's choice only (a click or the arrow keys), not when read_AV_settings checks
     ''' RadioButton22 at the start.
     ''' </summary>
