@@ -46,7 +46,7 @@ Partial Public Class KTU2
         Dim bpath As String
 
         Dim ktu_root_key As RegistryKey
-        ktu_root_key = Registry.LocalMachine.OpenSubKey("Software\\KTU", True)
+        ktu_root_key = Registry.LocalMachine.OpenSubKey("SOFTWARE\KTU", True)
 
         Dim afolder As String = ktu_root_key.GetValue("copy_of_bases")
         bpath = ""
@@ -87,7 +87,7 @@ back24:
         On Error Resume Next
 
         Dim ktu_root_key1 As RegistryKey
-        ktu_root_key1 = Registry.LocalMachine.OpenSubKey("Software\\KTU", True)
+        ktu_root_key1 = Registry.LocalMachine.OpenSubKey("SOFTWARE\KTU", True)
 
         Dim afolder1 As String = ktu_root_key1.GetValue("copy_of_bases")
         If afolder1 = "" Then GoTo back25

@@ -646,8 +646,8 @@ Partial Public Class KTU2
         Dim av_sig_text1 As String
         Dim fileNum As Short
         ' Opened with write access because the baselines are stored back with SetValue.
-        SOFTWARE1 = Registry.LocalMachine.OpenSubKey("SOFTWARE\\KTU\", True)
-        version_update1 = Registry.LocalMachine.OpenSubKey("SOFTWARE\\KTU\", True)
+        SOFTWARE1 = Registry.LocalMachine.OpenSubKey("SOFTWARE\KTU", True)
+        version_update1 = Registry.LocalMachine.OpenSubKey("SOFTWARE\KTU", True)
         Dim rollback_time, rollback_msb As Long
 
         Dim ss1 As String = ""

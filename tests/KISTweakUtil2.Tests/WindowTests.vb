@@ -20,7 +20,10 @@ Public Class WindowTests
         options.LinkLabel2.Links(0).Visited = False
         GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(options.LinkLabel2, {New LinkLabelLinkClickedEventArgs(options.LinkLabel2.Links(0))})
         options.Button1.PerformClick()
-        Pump(300)
+        ' Mono writes a key's values to its file 3 s after a change, and the update monitor's
+        ' 3-second poll must not write over them.
+        Pump(7000)
+        Assert.Contains("check_security", File.ReadAllText(Path.Combine(Environment.GetEnvironmentVariable("MONO_REGISTRY_PATH"), "LocalMachine", "software", "ktu", "values.xml")))
         Dim ktu = form.reg_use_animation
         Assert.Equal(1, ktu.GetValue("check_security"))
         Assert.Equal(1, ktu.GetValue("block_threats"))
