@@ -103,6 +103,15 @@ Public Class NavigationTests
         Raise(form.PictureBox3)
         Assert.Equal(665, form.Height)
         Assert.True(form.GroupBox30.Visible)
+        ' The open performance panel leaves the arrows and status lines free, and they leave its controls free.
+        For Each shown As Control In {form.PictureBox2, form.PictureBox3, form.Label17, form.Label104}
+            Assert.Same(shown, form.GetChildAtPoint(New Point(shown.Left + shown.Width \ 2, shown.Top + shown.Height \ 2)))
+            For Each inner As Control In form.GroupBox30.Controls
+                Dim bounds As Rectangle = inner.Bounds
+                bounds.Offset(form.GroupBox30.Location)
+                Assert.False(bounds.IntersectsWith(shown.Bounds), inner.Name & " under " & shown.Name)
+            Next
+        Next
         Raise(form.PictureBox3)
         Assert.False(form.GroupBox30.Visible)
         Stop_Program(form)
