@@ -1891,6 +1891,7 @@ Partial Public Class KTU2
         thread_traces.Start()
         thread_traces.Priority = ThreadPriority.Lowest
 
+        Label17.Text = ""
         thread_get_process = New Thread(AddressOf do_work_get_process)
         thread_get_process.ApartmentState = ApartmentState.STA
         thread_get_process.Start()
@@ -1916,7 +1917,6 @@ Partial Public Class KTU2
         Option_.BackColor = Color.FromArgb(reg_color.GetValue("color"))
         performance_wizzard.BackColor = Color.FromArgb(reg_color.GetValue("color"))
 
-        Label17.Text = ""
         LinkLabel6.Text = ""
 
         ProductType_ = environment1.GetValue("ProductType")

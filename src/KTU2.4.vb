@@ -88,7 +88,9 @@ Partial Public Class KTU2
 							disabled = 2
 						End If
 						If kis_running = 0 Then
-							RichTextBox1.AppendText("***********************" & vbcr & running & vbcr & DateTime.Now & vbcr & vbcr)
+							' Mono's text box breaks when two threads change it, so the log lines of this
+							' thread are added on the window's thread.
+							Invoke(Sub() RichTextBox1.AppendText("***********************" & vbcr & running & vbcr & DateTime.Now & vbcr & vbcr))
 							' Log file number 1 is shared by every worker. write_to_file stays 1
 							' while it is open, and the other workers wait on it.
 							If File.Exists(ktu_root & "\logs.txt") = True Then
@@ -119,7 +121,7 @@ Partial Public Class KTU2
 					Label17.Text = ""
 				End If
 				If kis_running = 1 Then
-					RichTextBox1.AppendText("***********************" & vbcr & not_running & vbcr & DateTime.Now & vbcr & vbcr)
+					Invoke(Sub() RichTextBox1.AppendText("***********************" & vbcr & not_running & vbcr & DateTime.Now & vbcr & vbcr))
 					If File.Exists(ktu_root & "\logs.txt") = True Then
 						Do Until write_to_file <> 1
 							Thread.Sleep(1000)
@@ -147,7 +149,7 @@ skip:
 				Label17.ForeColor = Color.DarkRed
 				disabled = 1
 				If kis_running = 0 Then
-					RichTextBox1.AppendText("***********************" & vbcr & half_running & vbcr & DateTime.Now & vbcr & vbcr)
+					Invoke(Sub() RichTextBox1.AppendText("***********************" & vbcr & half_running & vbcr & DateTime.Now & vbcr & vbcr))
 					If File.Exists(ktu_root & "\logs.txt") = True Then
 						Do Until write_to_file <> 1
 							Thread.Sleep(1000)
