@@ -168,7 +168,9 @@ L2:
         File.Delete("_temp_cp.tmp")
 back24444:
 
+        ' A planned folder that cannot be entered ends the copy at the common exit.
         If after_update_ = 1 Then
+            On Error GoTo a
             ChDir(planed_bases_copy_folder)
         End If
 
@@ -203,6 +205,8 @@ back24444:
         id = CurDir()
 
         My.Computer.FileSystem.CopyDirectory(id, k_, True)
+        ' A step above that failed leaves no usable copy: it is reported, and not as done.
+        If Err.Number <> 0 Then GoTo copy_failed
 
         ' The steps add up to 12+40+35+10+7 = 104. PerformStep stops at Maximum.
         ToolStripProgressBar1.Step = 40
@@ -258,7 +262,9 @@ back24444:
         ' The whole ProductRoot tree is copied into k_, then ChDir(k_) makes every delete and Kill
         ' below act on the copy only, never on the installed product. A file or folder that is
         ' already absent raises an error, which Resume Next skips.
+        Err.Clear()
         My.Computer.FileSystem.CopyDirectory(data, k_, True)
+        If Err.Number <> 0 Then GoTo copy_failed
         ToolStripProgressBar1.Step = 35
         ToolStripProgressBar1.PerformStep()
 
@@ -378,6 +384,12 @@ back24444:
         WriteLine(1, BasesCopyDone1 & k_ & "''." & vbCr & Date.Now & vbCr & vbCr)
 
         FileClose(1)
+        GoTo a
+
+copy_failed:
+        ToolStripProgressBar1.Value = 0
+        ToolStripProgressBar1.Visible = False
+        MessageBox.Show(Err.Description, error_, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
 ' Common exit, also reached on error and cancel. It restores ktu_root, stores q_bases under
 ' "delta" and returns the working folder to ktu_root. After a manual run, manual_copy goes back to
@@ -581,6 +593,8 @@ L0:
 
         MessageBox.Show(SettingsChanged & vbCr & SettingsChanged2, ktu, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
+        ' A log that cannot be written is skipped, so the flag below is always cleared.
+        On Error Resume Next
         If File.Exists(ktu_root & "\logs.txt") = True Then
             ' The write_to_file flag is taken only on the append path. It is cleared in both
             ' cases.

@@ -40,7 +40,7 @@ Partial Public Class KTU2
             Dim x1 = x / t1
 
         Loop
-        perf_index -= 1
+        Interlocked.Decrement(perf_index)
         ' This wait never ends unless DoWork_performance2 to 8 each finish, so they must run
         ' concurrently on other threads.
         Do While perf_index > 0
@@ -105,7 +105,8 @@ Partial Public Class KTU2
 
     ''' <summary>
     ''' Each of these seven workers spins 500000000 times, discards the result, then lowers
-    ''' perf_index once. Its count must stay at 7 to match the starting value of 8.
+    ''' perf_index once, atomically, since the workers end at about the same time. Its count must
+    ''' stay at 7 to match the starting value of 8.
     ''' </summary>
     Public Sub DoWork_performance2()
 
@@ -125,7 +126,7 @@ Partial Public Class KTU2
             Dim x1 = x / t1
 
         Loop
-        perf_index -= 1
+        Interlocked.Decrement(perf_index)
 
     End Sub
 
@@ -147,7 +148,7 @@ Partial Public Class KTU2
             Dim x1 = x / t1
 
         Loop
-        perf_index -= 1
+        Interlocked.Decrement(perf_index)
 
     End Sub
     Public Sub DoWork_performance4()
@@ -168,7 +169,7 @@ Partial Public Class KTU2
             Dim x1 = x / t1
 
         Loop
-        perf_index -= 1
+        Interlocked.Decrement(perf_index)
 
     End Sub
     Public Sub DoWork_performance5()
@@ -189,7 +190,7 @@ Partial Public Class KTU2
             Dim x1 = x / t1
 
         Loop
-        perf_index -= 1
+        Interlocked.Decrement(perf_index)
 
     End Sub
     Public Sub DoWork_performance6()
@@ -210,7 +211,7 @@ Partial Public Class KTU2
             Dim x1 = x / t1
 
         Loop
-        perf_index -= 1
+        Interlocked.Decrement(perf_index)
 
     End Sub
     Public Sub DoWork_performance7()
@@ -231,7 +232,7 @@ Partial Public Class KTU2
             Dim x1 = x / t1
 
         Loop
-        perf_index -= 1
+        Interlocked.Decrement(perf_index)
 
     End Sub
 
@@ -253,7 +254,7 @@ Partial Public Class KTU2
             Dim x1 = x / t1
 
         Loop
-        perf_index -= 1
+        Interlocked.Decrement(perf_index)
 
     End Sub
 
@@ -293,7 +294,7 @@ Partial Public Class KTU2
     ''' signal.
     ''' </summary>
     Public Sub reports_()
-        Dim second_l, minute_l As Short
+        Dim second_l, minute_l As Integer
         If Seven = 0 Then Exit Sub
 
         Dim second_interval, minute_interval As Short
@@ -333,8 +334,8 @@ Partial Public Class KTU2
             q2 = My.Computer.FileSystem.GetDriveInfo(root)
             freespace_root = q2.TotalFreeSpace / 1024 / 1024 / 1024
 
-            ' Below 0.5 GiB free on the report drive counts as low.
-            If freespace_report < 0.5 Then
+            ' Below 0.5 GiB free on the report drive or on the trace drive counts as low.
+            If freespace_report < 0.5 Or freespace_root < 0.5 Then
 
                 Label30.Text = low_disk_space
 
@@ -348,7 +349,7 @@ Partial Public Class KTU2
 
                 End If
 
-                If second_l = second_interval Then
+                If second_l >= second_interval And freespace_report < 0.5 Then
                     NotifyIcon1.ShowBalloonTip(1000, ktu, low_disk_space2 + Chr(13) + low_disk_space3, ToolTipIcon.Warning)
                     second_interval *= 2
 
@@ -361,9 +362,9 @@ Partial Public Class KTU2
                 End If
 
 
-                If TracesFile.GetValue("TraceFileEnable") <> 0 Then
+                If TracesFile.GetValue("TraceFileEnable") <> 0 And freespace_root < 0.5 Then
 
-                    If minute_l = minute_interval Then
+                    If minute_l >= minute_interval Then
                         NotifyIcon1.ShowBalloonTip(1000, ktu, low_disk_space2_2 + Chr(13) + low_disk_space3_2, ToolTipIcon.Warning)
                         minute_interval *= 2
                         If minute_interval > 1300 Then
@@ -427,15 +428,15 @@ Partial Public Class KTU2
     End Sub
 
     ''' <summary>
-    ''' Kills every process whose lowercased name equals NameWithoutType. A match needs
-    ''' NameWithoutType to be lowercase, and every same-named process dies, not just the new file's.
+    ''' Kills every process whose name equals NameWithoutType in any letter case. Every same-named
+    ''' process dies, not just the new file's.
     ''' </summary>
     Public Sub bad_process()
 
         Dim Proc() As Process
         Proc = Process.GetProcesses
         For Each pr As Process In Proc
-            If pr.ProcessName.ToLower = NameWithoutType Then
+            If pr.ProcessName.ToLower = NameWithoutType.ToLower Then
                 pr.Kill()
 
             End If
@@ -469,7 +470,7 @@ Partial Public Class KTU2
         On Error Resume Next
         Dim ascii_code, re_condition As Short
         Dim ProcessChars, detected As String
-        Dim signal_x As Short
+        Static signal_x As Short
         Dim fileNum As Short
         Dim detect As Byte
         Dim write_detected_name As Byte

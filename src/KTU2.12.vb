@@ -519,19 +519,19 @@ Partial Public Class KTU2
         sys_tmp = New String(102400) {}
         sys_ss = New String(102400) {}
         str_list = New String(10000) {}
-        ' The relative paths resolve against the current working directory, not the folder of the
-        ' executable. Encoding.Default reads the files in the system ANSI code page.
-        x_info = My.Computer.FileSystem.OpenTextFileReader("Parser\Un\incompatible_software.txt", System.Text.Encoding.Default)
-        y_info = My.Computer.FileSystem.OpenTextFileReader("Parser\Un\drv_info.txt", System.Text.Encoding.Default)
+        ' The lists are read from the program's folder. Encoding.Default reads the files in the
+        ' system ANSI code page.
+        x_info = My.Computer.FileSystem.OpenTextFileReader(ktu_root & "\Parser\Un\incompatible_software.txt", System.Text.Encoding.Default)
+        y_info = My.Computer.FileSystem.OpenTextFileReader(ktu_root & "\Parser\Un\drv_info.txt", System.Text.Encoding.Default)
 
         ' This first pass only counts lines. The first reader is read through while a_info counts
-        ' the reads that still leave data behind, and then the second reader raises q_info the
-        ' same way. The loop ends when drv_info.txt reaches its end.
-        While True
+        ' the lines read, and then the second reader raises q_info the same way. The loop ends
+        ' when drv_info.txt reaches its end, and is skipped when a list could not be opened.
+        While x_info IsNot Nothing And y_info IsNot Nothing
             If ka_info <> 1 Then
                 str_info = x_info.ReadLine()
+                If str_info IsNot Nothing Then a_info += 1
                 If x_info.EndOfStream = False Then
-                    a_info += 1
                     Continue While
                 End If
                 ka_info = 1
@@ -541,9 +541,8 @@ Partial Public Class KTU2
                 Exit While
             End If
             ss1 = y_info.ReadLine()
-            If y_info.EndOfStream = False Then
-                q_info += 1
-            Else
+            If ss1 IsNot Nothing Then q_info += 1
+            If y_info.EndOfStream = True Then
                 Exit While
             End If
         End While
@@ -553,8 +552,10 @@ Partial Public Class KTU2
         If ka_ki_info <> 1 Then
             ka_ki_info = 1
             'reset
-            x_info = My.Computer.FileSystem.OpenTextFileReader("Parser\Un\incompatible_software.txt", System.Text.Encoding.Default)
-            y_info = My.Computer.FileSystem.OpenTextFileReader("Parser\Un\drv_info.txt", System.Text.Encoding.Default)
+            x_info.Close()
+            y_info.Close()
+            x_info = My.Computer.FileSystem.OpenTextFileReader(ktu_root & "\Parser\Un\incompatible_software.txt", System.Text.Encoding.Default)
+            y_info = My.Computer.FileSystem.OpenTextFileReader(ktu_root & "\Parser\Un\drv_info.txt", System.Text.Encoding.Default)
         End If
 
 
@@ -587,7 +588,7 @@ Partial Public Class KTU2
             ' separator added. Each line must therefore be a bare file name or a relative path
             ' that fits after that prefix.
             If System.IO.File.Exists(drivers & sa_info(q_ki_info)) Then
-                Dim legal As String
+                Dim legal As String = ""
                 Dim prod As String
                 Dim company As String
                 Dim description As String

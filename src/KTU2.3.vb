@@ -238,12 +238,11 @@ Partial Public Class KTU2
 
         On Error Resume Next
 
-        ' The path is relative, so it resolves against the current directory (see CurDir above),
-        ' not the program folder used for the skin images further down. Encoding.Default is the
-        ' system ANSI code page, so the file must be saved in that code page for non-ASCII
+        ' The file is read from the program folder, like the skin images above. Encoding.Default
+        ' is the system ANSI code page, so the file must be saved in that code page for non-ASCII
         ' captions to read correctly. If the file cannot be opened, the error is skipped and no
         ' captions are loaded.
-        fileReader = My.Computer.FileSystem.OpenTextFileReader("Skin\localization.loc", System.Text.Encoding.Default)
+        fileReader = My.Computer.FileSystem.OpenTextFileReader(ktu_root & "\Skin\localization.loc", System.Text.Encoding.Default)
         Dim stringReader As String
         Dim string2 As String
         Dim replace As Short
@@ -254,7 +253,7 @@ Partial Public Class KTU2
         ' contained in a longer key also fires on that longer key's line. When a key occurs on
         ' several lines, the last one in the file wins, except for the keys that append to an
         ' earlier part.
-        Do Until fileReader.EndOfStream
+        Do Until fileReader Is Nothing OrElse fileReader.EndOfStream
             stringReader = fileReader.ReadLine()
 
             If stringReader Like "*Processes1*" Then
@@ -685,7 +684,7 @@ Partial Public Class KTU2
                 help_err2 = string2
             End If
 
-            If stringReader Like "*error_window" Then
+            If stringReader Like "*error_window*" Then
                 replace = InStr(1, stringReader, "=")
                 string2 = Mid(stringReader, replace + 1, 100)
                 error_ = string2
@@ -1871,11 +1870,11 @@ Partial Public Class KTU2
         thread_sp.Start()
 
         thread_sig = New Thread(AddressOf dowork_sig_)
-        thread_sp.ApartmentState = ApartmentState.STA
+        thread_sig.ApartmentState = ApartmentState.STA
         thread_sig.Start()
 
         thread_explorer = New Thread(AddressOf explorer_detection)
-        thread_sp.ApartmentState = ApartmentState.STA
+        thread_explorer.ApartmentState = ApartmentState.STA
         thread_explorer.Start()
 
         TraceRoot = environment1.GetValue("TraceRoot")

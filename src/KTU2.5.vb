@@ -17,7 +17,7 @@ Partial Public Class KTU2
     ''' </summary>
     Sub do_work_traces_2()
         Dim value As Single
-        Dim i As Int16
+        Dim i As Integer
         Dim compare As Double
 
         Dim size_mb As String

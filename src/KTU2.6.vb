@@ -160,7 +160,7 @@ skkip:
                 settings = Registry.LocalMachine.OpenSubKey("SOFTWARE\Wow6432Node\KasperskyLab\AVP6\settings", True)
                 data = Registry.LocalMachine.OpenSubKey("SOFTWARE\Wow6432Node\KasperskyLab\AVP6\data", True)
                 file_av = Registry.LocalMachine.OpenSubKey("SOFTWARE\Wow6432Node\KasperskyLab\AVP6\profiles\File_Monitoring\settings\0", True)
-                file_av2 = Registry.LocalMachine.OpenSubKey("SOFTWARE\KasperskyLab\AVP6\profiles\File_Monitoring\settings", True)
+                file_av2 = Registry.LocalMachine.OpenSubKey("SOFTWARE\Wow6432Node\KasperskyLab\AVP6\profiles\File_Monitoring\settings", True)
                 web_av = Registry.LocalMachine.OpenSubKey("SOFTWARE\\Wow6432Node\KasperskyLab\AVP6\Web_Monitoring\httpscan\settings\", True)
                 TracesFile = Registry.LocalMachine.OpenSubKey("SOFTWARE\Wow6432Node\KasperskyLab\AVP6\Trace\Default\", True)
                 Mail_Monitoring = Registry.LocalMachine.OpenSubKey("SOFTWARE\Wow6432Node\KasperskyLab\AVP6\Mail_Monitoring\settings\", True)

@@ -62,7 +62,7 @@ Partial Public Class KTU2
         Label13.Font = New Font("Microsoft Sans Serif", 8.25 / k, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
         Label14.Font = New Font("Microsoft Sans Serif", 8.25 / k, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
         Label42.Font = New Font("Microsoft Sans Serif", 8.25 / k, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
-        Label49.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
+        Label49.Font = New Font("Microsoft Sans Serif", 8.25 / k, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
         LinkLabel2.Location = New Point((195 * k), (20 * k))
     End Sub
 
@@ -264,15 +264,15 @@ Partial Public Class KTU2
     End Sub
 
     ''' <summary>
-    ''' Runs on its own thread so the Sleep calls do not freeze the window. Three hide/show cycles
-    ''' of 700 ms + 700 ms take 4.2 s in total.
+    ''' Runs on its own thread so the Sleep calls do not freeze the window, and changes the label
+    ''' on the window's thread. Three hide/show cycles of 700 ms + 700 ms take 4.2 s in total.
     ''' </summary>
     Private Sub av_name_fly()
         sound()
         For i As Short = 1 To 3 Step 1
-            Label75.Visible = False
+            Invoke(Sub() Label75.Visible = False)
             Thread.Sleep(700)
-            Label75.Visible = True
+            Invoke(Sub() Label75.Visible = True)
             Thread.Sleep(700)
         Next
     End Sub
@@ -283,9 +283,9 @@ Partial Public Class KTU2
     Private Sub ktu_name_fly()
         sound()
         For i As Short = 1 To 3 Step 1
-            About.Visible = False
+            Invoke(Sub() About.Visible = False)
             Thread.Sleep(700)
-            About.Visible = True
+            Invoke(Sub() About.Visible = True)
             Thread.Sleep(700)
         Next
     End Sub
@@ -342,8 +342,7 @@ Partial Public Class KTU2
         ' If help.Kill or newThread_traces_.Abort raises an error, On Error Resume Next moves on
         ' to the next line, so Dispose is still reached.
         On Error Resume Next
-        ' Even after this block runs, execution continues into the shutdown check below. For any
-        ' reason other than WindowsShutDown, that check still sets e.Cancel and hides the form.
+        ' After this block the form is gone, so the shutdown check below is not reached.
         If closing_1 = 1 Then
             Me.Width = 703
             help.Kill()
@@ -352,6 +351,7 @@ Partial Public Class KTU2
             ' tray icon left to its finalizer stops the process from ending.
             NotifyIcon1.Dispose()
             Me.Dispose()
+            Exit Sub
         End If
         If e.CloseReason = CloseReason.WindowsShutDown Then
             Me.Width = 703

@@ -24,7 +24,9 @@ Partial Public Class KTU2
             environment1.SetValue("Localization", settings.GetValue("Ins_Localization"))
         End If
         RichTextBox1.AppendText("***********************" & vbCr & "Localization" & vbCr & SettingsChanged & vbCr & SettingsChanged2 & vbCr & CStr(Date.Now) & vbCr & vbCr)
-        ' Output creates logs.txt on first use, and later entries append.
+        ' Output creates logs.txt on first use, and later entries append. A log that cannot be
+        ' written is skipped, so the flag is always cleared.
+        On Error Resume Next
         If IO.File.Exists(ktu_root & "\logs.txt") Then
             ' write_to_file = 1 marks the log as held by another writer, and this polls once a
             ' second until it is released. The flag is set only when the log already exists and is
@@ -79,6 +81,8 @@ cont:
         ToolStripProgressBar1.Value = 0
         ToolStripProgressBar1.Visible = False
 
+        ' A log that cannot be written is skipped, so the flag below is always cleared.
+        On Error Resume Next
         If IO.File.Exists(ktu_root & "\logs.txt") Then
             Do While write_to_file = 1
                 Thread.Sleep(1000)
@@ -359,6 +363,8 @@ Shell1:
             Thread.Sleep(2000)
             Label111.Text = ""
             reg_use_sound.SetValue("DateToTurnOff", "")
+            ' A log that cannot be written is skipped, so the flag below is always cleared.
+            On Error Resume Next
             If IO.File.Exists(ktu_root & "\logs.txt") Then
                 Do While write_to_file = 1
                     Thread.Sleep(1000)
@@ -389,7 +395,7 @@ Shell1:
             RadioButton19.Enabled = False
             RadioButton25.Checked = True
         End If
-        Label58.Text = TraceFileEnable1 : Label58.ForeColor = Color.Blue
+        Label58.Text = TraceFileEnable2 : Label58.ForeColor = Color.Blue
 
         GoTo cont2
 er3:

@@ -37,7 +37,8 @@ Partial Public Class KTU2
             RichTextBox1.AppendText("***********************" & vbCr & "AskPassword" & vbCr & SettingsChanged & vbCr & SettingsChanged2 & vbCr & DateTime.Now & vbCr & vbCr)
             ' Polls once per second while write_to_file is 1. This runs on the UI thread, so the
             ' form stops responding while it waits. The flag is set to 1 before file number 1 is
-            ' opened and cleared after it is closed.
+            ' opened and cleared after it is closed; a log that cannot be written is skipped.
+            On Error Resume Next
             Do While True
                 If write_to_file = 1 Then
                     Thread.Sleep(1000)
@@ -76,6 +77,8 @@ Partial Public Class KTU2
         key.SetValue(name, value)
         If message Is Nothing Then message = SettingsChanged & vbCr & SettingsChanged2
         RichTextBox1.AppendText("***********************" & vbCr & name & vbCr & message & vbCr & DateTime.Now & vbCr & vbCr)
+        ' A log that cannot be written is skipped, so the flag below is always cleared.
+        On Error Resume Next
         Do While write_to_file = 1
             Thread.Sleep(1000)
         Loop
@@ -253,7 +256,7 @@ Partial Public Class KTU2
         End If
         ' A wide form that is still hidden keeps its size, and the arrow image is not flipped.
         ' Otherwise the image is rotated on every resize, so its direction tracks the width.
-        If Me.Width > 1000 And tray = 1 Then
+        If Me.Width >= 1000 And tray = 1 Then
 
         Else
             Me.Width = x

@@ -273,7 +273,7 @@ Partial Public Class KTU2
     Public file_av_text As String
     Public web_av_text As String
     Public mail_av_text As String
-    Public perf_index As Short
+    Public perf_index As Integer
     Public ProductType_ As String
     Public StrangeFileDetected1 As String
     Public StrangeFileDetected2 As String

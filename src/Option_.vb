@@ -294,6 +294,7 @@ Public Class Option_
         If path__ = "" Then
         Else
             KTU2.planed_bases_copy_folder = path__
+            LinkLabel1.Text = path__
         End If
     End Sub
     Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked

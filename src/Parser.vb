@@ -113,21 +113,24 @@ Public Class Parser
             MsgBox(KTU2.NothingToDo2)
             GoTo end1
         End If
-        fileReader = My.Computer.FileSystem.OpenTextFileReader(file_name, System.Text.Encoding.Default)
+        ' The report has a reader of its own, closed after the loop. The text box and the cursor
+        ' belong to the window's thread and are changed there.
+        Dim fileReader As StreamReader = My.Computer.FileSystem.OpenTextFileReader(file_name, System.Text.Encoding.Default)
         file_data = ""
-        RichTextBox1.Clear()
-        Cursor = Cursors.WaitCursor
+        Invoke(Sub() RichTextBox1.Clear())
+        Invoke(Sub() Cursor = Cursors.WaitCursor)
         ' The loop reads before testing EndOfStream, so an empty file still appends one vbCr.
         Do
 
             file_data = fileReader.ReadLine()
-            RichTextBox1.AppendText(file_data + vbCr)
+            Invoke(Sub() RichTextBox1.AppendText(file_data + vbCr))
 
         Loop Until fileReader.EndOfStream
+        fileReader.Close()
 
 end1:
 
-        Cursor = Cursors.Default
+        Invoke(Sub() Cursor = Cursors.Default)
 
 
     End Sub
@@ -232,8 +235,9 @@ end1:
 RETURN2:
         ret = 1
 
-        ' The first pass has consumed the stream, so the file is reopened to read the names from
-        ' the start.
+        ' The first pass has consumed the stream, so the file is closed and reopened to read the
+        ' names from the start.
+        fileReader3.Close()
         fileReader3 = My.Computer.FileSystem.OpenTextFileReader("Parser\Un\soft.txt", System.Text.Encoding.Default)
 RETURN1:
         For j = 1 To lines_count
@@ -269,6 +273,7 @@ RETURN1:
                 End If
             Next
         Loop
+        fileReader2.Close()
         If strout = "" Then
             MsgBox(uncompatible_software1)
             GoTo end1

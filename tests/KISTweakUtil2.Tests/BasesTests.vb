@@ -30,6 +30,12 @@ Public Class BasesTests
         Assert.Equal("1250", form.delta.GetValue("delta"))
         Wait_For_Log(Caption("BasesCopyDone1"))
         Directory.Delete(copy, True)
+        ' A copy that fails on the way is reported as failed, not as done.
+        Directory.Delete(Path.Combine(form.DataRoot, "bases"), True)
+        Messages.Clear()
+        form.Button16.PerformClick()
+        Assert.DoesNotContain(Messages, Function(m) m.StartsWith(Caption("BasesCopyDone1")))
+        Directory.Delete(copy, True)
         Stop_Program(form)
     End Sub
 
@@ -48,6 +54,13 @@ Public Class BasesTests
         Dim form = Start()
         Assert_Copy(Path.Combine(planned, "copy_of_bases"))
         Assert.Contains(Caption("BasesDelta1") & " 50", form.RichTextBox1.Text)
+        ' A planned folder that is gone (a removed drive) ends the copy at the common exit.
+        Wait_For_Log(Caption("BasesCopyDone1"))
+        form.planed_bases_copy_folder = Path.Combine(Root, "removed drive")
+        ChDir(Root)
+        form.bases_copy()
+        Wait_For(Function() CurDir() = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c))
+        Assert.Equal(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c), CurDir())
         Stop_Program(form)
     End Sub
 End Class

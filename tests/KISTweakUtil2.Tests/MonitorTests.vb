@@ -51,12 +51,12 @@ Public Class MonitorTests
         ktu.SetValue("check_security", 1)
         ktu.SetValue("block_threats", 1)
         ktu.SetValue("terminate_threats", 1)
-        Dim quarantined As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Quar", "newtool.exe_")
+        Dim quarantined As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Quar", "NewTool.exe_")
         File.Delete(quarantined)
-        Dim newtool = Start_Named_Process("newtool")
+        Dim newtool = Start_Named_Process("NewTool")
         Dim form = Start()
-        Dim full_name As String = Path.Combine(Root, "Windows") & "\newtool.exe"
-        File.WriteAllText(Path.Combine(Root, "Windows", "newtool.exe"), "a new program")
+        Dim full_name As String = Path.Combine(Root, "Windows") & "\NewTool.exe"
+        File.WriteAllText(Path.Combine(Root, "Windows", "NewTool.exe"), "a new program")
         Wait_For(Function() form.RichTextBox1.Text.Contains(full_name))
         Assert.Contains(full_name, form.RichTextBox1.Text)
         Wait_For_Log(full_name)
@@ -84,9 +84,12 @@ Public Class MonitorTests
     Public Sub Other_security_software_is_reported_from_its_process()
         Install("9")
         Start_Named_Process("avgnt")
+        ' The last driver of the list, with the last copyright of the list.
+        File.Copy(GetType(MonitorTests).Assembly.Location, Path.Combine(Root, "Windows", "system32", "drivers", "cmdguard.sys"))
         Dim form = Start()
         Wait_For(Function() form.RichTextBox1.Text.Contains(Caption("Un_software_detected1")))
         Assert.Contains(Caption("Processes1") & vbCr & "avgnt", form.RichTextBox1.Text)
+        Assert.Contains("\system32\drivers\cmdguard.sys", form.RichTextBox1.Text)
         Assert.Single(Split(form.RichTextBox1.Text, Caption("Processes1")).Skip(1))
         Stop_Program(form)
     End Sub

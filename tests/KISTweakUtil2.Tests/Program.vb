@@ -35,11 +35,12 @@ Public Module Program
 
     ''' <summary>
     ''' The main form as the program creates it: the default instance that OnCreateMainForm hands
-    ''' to the application, shown, with Load run.
+    ''' to the application, shown, with Load run; started in the program's folder or in folder.
     ''' </summary>
-    Public Function Start() As KTU2
+    Public Function Start(Optional ByVal folder As String = Nothing) As KTU2
         ChDir(AppDomain.CurrentDomain.BaseDirectory)
         File.Delete("logs.txt")
+        If folder IsNot Nothing Then ChDir(folder)
         Answerer = New Timer With {.Interval = 100}
         Answerer.Start()
         Dim form As KTU2 = Global.KIS_Tweak_Util_2.My.MyProject.Forms.KTU2
@@ -77,6 +78,14 @@ Public Module Program
         Do Until condition() OrElse Date.Now > until
             Pump(100)
         Loop
+    End Sub
+
+    ''' <summary>
+    ''' Puts a folder in the place of logs.txt, so that the program cannot write its log.
+    ''' </summary>
+    Public Sub Block_Log()
+        File.Delete("logs.txt")
+        Directory.CreateDirectory("logs.txt")
     End Sub
 
     ''' <summary>

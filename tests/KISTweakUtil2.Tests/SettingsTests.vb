@@ -19,6 +19,14 @@ Public Class SettingsTests
         form.Button1.PerformClick()
         Pump(300)
         Assert.Equal(Caption("NothingToDo1"), Messages.Last())
+        ' A log that cannot be written is skipped, and the next OK button still writes.
+        Block_Log()
+        Raise(form.Label42)
+        form.RadioButton29.Checked = True
+        form.Button21.PerformClick()
+        form.RadioButton28.Checked = True
+        form.Button21.PerformClick()
+        Assert.Equal(0, form.file_av2.GetValue("AskPassword"))
         Stop_Program(form)
     End Sub
 

@@ -2,7 +2,8 @@ Public Class StartTests
     <Fact>
     Public Sub Without_a_suite_the_window_shows_the_not_installed_state()
         Install("none")
-        Dim form = Start()
+        ' Started in another folder, as a shortcut may: the captions still come from the program's.
+        Dim form = Start(Root)
         Assert.True(form.Visible)
         Assert.Equal(0, form.Seven)
         Assert.Equal(0, form.AV_installed)

@@ -33,6 +33,11 @@ Public Class TracesTests
         Raise(form.Label71)
         form.Button17.PerformClick()
         Wait_For_Log(Caption("TracesOff"))
+        ' A log that cannot be written does not stop the turn-off or its message.
+        Block_Log()
+        form.RadioButton20.Checked = True
+        form.Button17.PerformClick()
+        Assert.Equal(Caption("TracesOff"), Messages.Last())
         Stop_Program(form)
     End Sub
 
