@@ -1880,15 +1880,16 @@ Partial Public Class KTU2
         TraceRoot = environment1.GetValue("TraceRoot")
         thread_trace_root = New Thread(AddressOf dowork_TraceRoot)
         thread_trace_root.ApartmentState = ApartmentState.STA
-        thread_trace_root.Start()
-        ' Priority is lowered after Start, so the thread may already run briefly at normal
-        ' priority. The traces and avp check threads below work the same way.
+        ' Priority is lowered before Start: a thread that has already ended (the avp check ends
+        ' at once when no suite is installed) takes no priority, and Mono aborts the program.
+        ' The traces and avp check threads below work the same way.
         thread_trace_root.Priority = ThreadPriority.Lowest
+        thread_trace_root.Start()
 
         thread_traces = New Thread(AddressOf do_work_traces_2)
         thread_traces.ApartmentState = ApartmentState.STA
-        thread_traces.Start()
         thread_traces.Priority = ThreadPriority.Lowest
+        thread_traces.Start()
 
         Label17.Text = ""
         thread_get_process = New Thread(AddressOf do_work_get_process)
@@ -1897,8 +1898,8 @@ Partial Public Class KTU2
 
         thread_avp_check = New Thread(AddressOf avp_not_running_check)
         thread_avp_check.ApartmentState = ApartmentState.STA
-        thread_avp_check.Start()
         thread_avp_check.Priority = ThreadPriority.Lowest
+        thread_avp_check.Start()
 
         Label30.Text = ""
         Label35.Text = ""
