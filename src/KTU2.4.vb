@@ -19,40 +19,44 @@ Partial Public Class KTU2
 		While Me.Width <> 703
 			If kis_running = 1 Or settings.GetValue("EnableSelfProtection") = 1 Then
 				If disabled <> 1 Then
-					Button1.Enabled = False
-					Button2.Enabled = False
-					Button3.Enabled = False
-					Button4.Enabled = False
-					Button5.Enabled = False
-					Button6.Enabled = False
-					Button8.Enabled = False
-					Button9.Enabled = False
-					Button10.Enabled = False
-					Button11.Enabled = False
-					Button12.Enabled = False
-					Button13.Enabled = False
-					Button15.Enabled = False
-					Button21.Enabled = False
+					BeginInvoke(Sub()
+						Button1.Enabled = False
+						Button2.Enabled = False
+						Button3.Enabled = False
+						Button4.Enabled = False
+						Button5.Enabled = False
+						Button6.Enabled = False
+						Button8.Enabled = False
+						Button9.Enabled = False
+						Button10.Enabled = False
+						Button11.Enabled = False
+						Button12.Enabled = False
+						Button13.Enabled = False
+						Button15.Enabled = False
+						Button21.Enabled = False
+					End Sub)
 					disabled = 1
 				End If
 			End If
 	
 			If kis_running = 0 And settings.GetValue("EnableSelfProtection") = 0 Then
 				If disabled <> 0 Then
-					Button1.Enabled = True
-					Button2.Enabled = True
-					Button3.Enabled = True
-					Button4.Enabled = True
-					Button5.Enabled = True
-					Button6.Enabled = True
-					Button8.Enabled = True
-					Button9.Enabled = True
-					Button10.Enabled = True
-					Button11.Enabled = True
-					Button12.Enabled = True
-					Button13.Enabled = True
-					Button15.Enabled = True
-					Button21.Enabled = True
+					BeginInvoke(Sub()
+						Button1.Enabled = True
+						Button2.Enabled = True
+						Button3.Enabled = True
+						Button4.Enabled = True
+						Button5.Enabled = True
+						Button6.Enabled = True
+						Button8.Enabled = True
+						Button9.Enabled = True
+						Button10.Enabled = True
+						Button11.Enabled = True
+						Button12.Enabled = True
+						Button13.Enabled = True
+						Button15.Enabled = True
+						Button21.Enabled = True
+					End Sub)
 					disabled = 0
 				End If
 			End If
@@ -82,15 +86,17 @@ Partial Public Class KTU2
 					If check_proc = 2 Then
 						check_proc = 0
 						If disabled <> 2 Then
-							Label17.Text = running
-							Label17.ForeColor = Color.Black
+							BeginInvoke(Sub()
+								Label17.Text = running
+								Label17.ForeColor = Color.Black
+							End Sub)
 								  
 							disabled = 2
 						End If
 						If kis_running = 0 Then
 							' Mono's text box breaks when two threads change it, so the log lines of this
 							' thread are added on the window's thread.
-							Invoke(Sub() RichTextBox1.AppendText("***********************" & vbcr & running & vbcr & DateTime.Now & vbcr & vbcr))
+							BeginInvoke(Sub() RichTextBox1.AppendText("***********************" & vbcr & running & vbcr & DateTime.Now & vbcr & vbcr))
 							' Log file number 1 is shared by every worker. write_to_file stays 1
 							' while it is open, and the other workers wait on it.
 							If File.Exists(ktu_root & "\logs.txt") = True Then
@@ -114,14 +120,16 @@ Partial Public Class KTU2
 			Next theProcess
 			If check_proc < 1 Then
 				If Seven <> 0 Then
-					Label17.Text = not_running
-					Label17.ForeColor = Color.Red
+					BeginInvoke(Sub()
+						Label17.Text = not_running
+						Label17.ForeColor = Color.Red
+					End Sub)
 					disabled = 0
 				Else
-					Label17.Text = ""
+					BeginInvoke(Sub() Label17.Text = "")
 				End If
 				If kis_running = 1 Then
-					Invoke(Sub() RichTextBox1.AppendText("***********************" & vbcr & not_running & vbcr & DateTime.Now & vbcr & vbcr))
+					BeginInvoke(Sub() RichTextBox1.AppendText("***********************" & vbcr & not_running & vbcr & DateTime.Now & vbcr & vbcr))
 					If File.Exists(ktu_root & "\logs.txt") = True Then
 						Do Until write_to_file <> 1
 							Thread.Sleep(1000)
@@ -145,11 +153,13 @@ skip:
 				Thread.Sleep(2000)
 				If check_proc <> 1 Then Exit Do
 				check_proc = 0
-				Label17.Text = half_running
-				Label17.ForeColor = Color.DarkRed
+				BeginInvoke(Sub()
+					Label17.Text = half_running
+					Label17.ForeColor = Color.DarkRed
+				End Sub)
 				disabled = 1
 				If kis_running = 0 Then
-					Invoke(Sub() RichTextBox1.AppendText("***********************" & vbcr & half_running & vbcr & DateTime.Now & vbcr & vbcr))
+					BeginInvoke(Sub() RichTextBox1.AppendText("***********************" & vbcr & half_running & vbcr & DateTime.Now & vbcr & vbcr))
 					If File.Exists(ktu_root & "\logs.txt") = True Then
 						Do Until write_to_file <> 1
 							Thread.Sleep(1000)
@@ -169,8 +179,11 @@ skip:
 		Loop
 	End Sub
 	Public Sub dowork_sp()
-		' Turns off the cross-thread check for the whole form, so these worker threads can set
-		' control properties directly.
+		' Turns off the cross-thread check for the whole form, so the other worker threads can set
+		' control properties directly. This one and the two above post their changes to the
+		' window's thread, since Mono's text drawing breaks when two threads draw at once. They
+		' post without waiting: these threads start in Load, when Mono's Invoke would still run
+		' the change on the calling thread, and a click waiting on logs.txt cannot stall them.
 		CheckForIllegalCrossThreadCalls = False
 		If AV_installed = 0 Then GoTo tray_check
 		' Starts from the current registry value, so the state already in place at startup is not
@@ -184,7 +197,7 @@ skip:
 				Do Until Me.Width = 703
 					If AV_installed <> 0 Then
 						If settings.GetValue("EnableSelfProtection") = 1 Then
-							Label104.Text = SelfProtectionEnabled
+							BeginInvoke(Sub() Label104.Text = SelfProtectionEnabled)
 							If old_SP_setting = 0 Then
 								If File.Exists(ktu_root & "\logs.txt") = True Then
 									Do Until write_to_file <> 1
@@ -195,16 +208,16 @@ skip:
 								Else
 									FileOpen(1, ktu_root & "\logs.txt", OpenMode.Output)
 								End If
-								RichTextBox1.AppendText("***********************" & vbcr & SelfProtectionEnabled & vbcr & DateTime.Now & vbcr & vbcr)
+								BeginInvoke(Sub() RichTextBox1.AppendText("***********************" & vbcr & SelfProtectionEnabled & vbcr & DateTime.Now & vbcr & vbcr))
 								WriteLine(1, SelfProtectionEnabled & vbcr & DateTime.Now & vbcr & vbcr)
 								FileClose(1)
 		    
 								write_to_file = 0
 							End If
-							Label104.ForeColor = Color.Black
+							BeginInvoke(Sub() Label104.ForeColor = Color.Black)
 							old_SP_setting = 1
 						Else
-							Label104.Text = SelfProtectionDisabled
+							BeginInvoke(Sub() Label104.Text = SelfProtectionDisabled)
 							If old_SP_setting = 1 Then
 								If File.Exists(ktu_root & "\logs.txt") = True Then
 									Do Until write_to_file <> 1
@@ -215,13 +228,13 @@ skip:
 								Else
 									FileOpen(1, ktu_root & "\logs.txt", OpenMode.Output)
 								End If
-								RichTextBox1.AppendText("***********************" & vbcr & SelfProtectionDisabled & vbcr & DateTime.Now & vbcr & vbcr)
+								BeginInvoke(Sub() RichTextBox1.AppendText("***********************" & vbcr & SelfProtectionDisabled & vbcr & DateTime.Now & vbcr & vbcr))
 								WriteLine(1, SelfProtectionDisabled & vbcr & DateTime.Now & vbcr & vbcr)
 								FileClose(1)
 		    
 								write_to_file = 0
 							End If
-							Label104.ForeColor = Color.Red
+							BeginInvoke(Sub() Label104.ForeColor = Color.Red)
 							old_SP_setting = 0
 						End If
 					End If
@@ -243,8 +256,8 @@ tray_check:
 					End If
 				Loop
 			Case Else
-				Label50.Visible = True
-				Label104.Text = SelfProtectionDisabled
+				BeginInvoke(Sub() Label50.Visible = True)
+				BeginInvoke(Sub() Label104.Text = SelfProtectionDisabled)
 		End Select
 	End Sub
 	Public Sub dowork_TraceRoot()
