@@ -19,7 +19,7 @@ Partial Public Class KTU2
 		While Me.Width <> 703
 			If kis_running = 1 Or settings.GetValue("EnableSelfProtection") = 1 Then
 				If disabled <> 1 Then
-					BeginInvoke(Sub()
+					If IsHandleCreated Then BeginInvoke(Sub()
 						Button1.Enabled = False
 						Button2.Enabled = False
 						Button3.Enabled = False
@@ -41,7 +41,7 @@ Partial Public Class KTU2
 	
 			If kis_running = 0 And settings.GetValue("EnableSelfProtection") = 0 Then
 				If disabled <> 0 Then
-					BeginInvoke(Sub()
+					If IsHandleCreated Then BeginInvoke(Sub()
 						Button1.Enabled = True
 						Button2.Enabled = True
 						Button3.Enabled = True
@@ -86,7 +86,7 @@ Partial Public Class KTU2
 					If check_proc = 2 Then
 						check_proc = 0
 						If disabled <> 2 Then
-							BeginInvoke(Sub()
+							If IsHandleCreated Then BeginInvoke(Sub()
 								Label17.Text = running
 								Label17.ForeColor = Color.Black
 							End Sub)
@@ -96,7 +96,7 @@ Partial Public Class KTU2
 						If kis_running = 0 Then
 							' Mono's text box breaks when two threads change it, so the log lines of this
 							' thread are added on the window's thread.
-							BeginInvoke(Sub() RichTextBox1.AppendText("***********************" & vbcr & running & vbcr & DateTime.Now & vbcr & vbcr))
+							If IsHandleCreated Then BeginInvoke(Sub() RichTextBox1.AppendText("***********************" & vbcr & running & vbcr & DateTime.Now & vbcr & vbcr))
 							' Log file number 1 is shared by every worker. write_to_file stays 1
 							' while it is open, and the other workers wait on it.
 							If File.Exists(ktu_root & "\logs.txt") = True Then
@@ -120,16 +120,16 @@ Partial Public Class KTU2
 			Next theProcess
 			If check_proc < 1 Then
 				If Seven <> 0 Then
-					BeginInvoke(Sub()
+					If IsHandleCreated Then BeginInvoke(Sub()
 						Label17.Text = not_running
 						Label17.ForeColor = Color.Red
 					End Sub)
 					disabled = 0
 				Else
-					BeginInvoke(Sub() Label17.Text = "")
+					If IsHandleCreated Then BeginInvoke(Sub() Label17.Text = "")
 				End If
 				If kis_running = 1 Then
-					BeginInvoke(Sub() RichTextBox1.AppendText("***********************" & vbcr & not_running & vbcr & DateTime.Now & vbcr & vbcr))
+					If IsHandleCreated Then BeginInvoke(Sub() RichTextBox1.AppendText("***********************" & vbcr & not_running & vbcr & DateTime.Now & vbcr & vbcr))
 					If File.Exists(ktu_root & "\logs.txt") = True Then
 						Do Until write_to_file <> 1
 							Thread.Sleep(1000)
@@ -153,13 +153,13 @@ skip:
 				Thread.Sleep(2000)
 				If check_proc <> 1 Then Exit Do
 				check_proc = 0
-				BeginInvoke(Sub()
+				If IsHandleCreated Then BeginInvoke(Sub()
 					Label17.Text = half_running
 					Label17.ForeColor = Color.DarkRed
 				End Sub)
 				disabled = 1
 				If kis_running = 0 Then
-					BeginInvoke(Sub() RichTextBox1.AppendText("***********************" & vbcr & half_running & vbcr & DateTime.Now & vbcr & vbcr))
+					If IsHandleCreated Then BeginInvoke(Sub() RichTextBox1.AppendText("***********************" & vbcr & half_running & vbcr & DateTime.Now & vbcr & vbcr))
 					If File.Exists(ktu_root & "\logs.txt") = True Then
 						Do Until write_to_file <> 1
 							Thread.Sleep(1000)
@@ -184,6 +184,7 @@ skip:
 		' window's thread, since Mono's text drawing breaks when two threads draw at once. They
 		' post without waiting: these threads start in Load, when Mono's Invoke would still run
 		' the change on the calling thread, and a click waiting on logs.txt cannot stall them.
+		' Once the window is closed it has no handle, and nothing is posted.
 		CheckForIllegalCrossThreadCalls = False
 		If AV_installed = 0 Then GoTo tray_check
 		' Starts from the current registry value, so the state already in place at startup is not
@@ -197,7 +198,7 @@ skip:
 				Do Until Me.Width = 703
 					If AV_installed <> 0 Then
 						If settings.GetValue("EnableSelfProtection") = 1 Then
-							BeginInvoke(Sub() Label104.Text = SelfProtectionEnabled)
+							If IsHandleCreated Then BeginInvoke(Sub() Label104.Text = SelfProtectionEnabled)
 							If old_SP_setting = 0 Then
 								If File.Exists(ktu_root & "\logs.txt") = True Then
 									Do Until write_to_file <> 1
@@ -208,16 +209,16 @@ skip:
 								Else
 									FileOpen(1, ktu_root & "\logs.txt", OpenMode.Output)
 								End If
-								BeginInvoke(Sub() RichTextBox1.AppendText("***********************" & vbcr & SelfProtectionEnabled & vbcr & DateTime.Now & vbcr & vbcr))
+								If IsHandleCreated Then BeginInvoke(Sub() RichTextBox1.AppendText("***********************" & vbcr & SelfProtectionEnabled & vbcr & DateTime.Now & vbcr & vbcr))
 								WriteLine(1, SelfProtectionEnabled & vbcr & DateTime.Now & vbcr & vbcr)
 								FileClose(1)
 		    
 								write_to_file = 0
 							End If
-							BeginInvoke(Sub() Label104.ForeColor = Color.Black)
+							If IsHandleCreated Then BeginInvoke(Sub() Label104.ForeColor = Color.Black)
 							old_SP_setting = 1
 						Else
-							BeginInvoke(Sub() Label104.Text = SelfProtectionDisabled)
+							If IsHandleCreated Then BeginInvoke(Sub() Label104.Text = SelfProtectionDisabled)
 							If old_SP_setting = 1 Then
 								If File.Exists(ktu_root & "\logs.txt") = True Then
 									Do Until write_to_file <> 1
@@ -228,13 +229,13 @@ skip:
 								Else
 									FileOpen(1, ktu_root & "\logs.txt", OpenMode.Output)
 								End If
-								BeginInvoke(Sub() RichTextBox1.AppendText("***********************" & vbcr & SelfProtectionDisabled & vbcr & DateTime.Now & vbcr & vbcr))
+								If IsHandleCreated Then BeginInvoke(Sub() RichTextBox1.AppendText("***********************" & vbcr & SelfProtectionDisabled & vbcr & DateTime.Now & vbcr & vbcr))
 								WriteLine(1, SelfProtectionDisabled & vbcr & DateTime.Now & vbcr & vbcr)
 								FileClose(1)
 		    
 								write_to_file = 0
 							End If
-							BeginInvoke(Sub() Label104.ForeColor = Color.Red)
+							If IsHandleCreated Then BeginInvoke(Sub() Label104.ForeColor = Color.Red)
 							old_SP_setting = 0
 						End If
 					End If
@@ -256,8 +257,8 @@ tray_check:
 					End If
 				Loop
 			Case Else
-				BeginInvoke(Sub() Label50.Visible = True)
-				BeginInvoke(Sub() Label104.Text = SelfProtectionDisabled)
+				If IsHandleCreated Then BeginInvoke(Sub() Label50.Visible = True)
+				If IsHandleCreated Then BeginInvoke(Sub() Label104.Text = SelfProtectionDisabled)
 		End Select
 	End Sub
 	Public Sub dowork_TraceRoot()
