@@ -10,6 +10,15 @@ Partial Public Class KTU2
 	Inherits System.Windows.Forms.Form
 
 	''' <summary>
+	''' Runs change on the window's thread without waiting, since Mono's text drawing breaks when
+	''' two threads draw at once. These pollers start in Load, when Mono's Invoke would still run
+	''' the change on the calling thread, and a click waiting on logs.txt cannot stall them. Once
+	''' the window is closed it has no handle, and nothing is posted.
+	''' </summary>
+	Private Sub post_to_window(ByVal change As MethodInvoker)
+		If IsHandleCreated Then BeginInvoke(change)
+	End Sub
+	''' <summary>
 	''' Disables the tool buttons while the antivirus runs or self-protection is on. Re-enables them
 	''' only when both are off. disabled makes each change happen once.
 	''' </summary>
@@ -19,7 +28,7 @@ Partial Public Class KTU2
 		While Me.Width <> 703
 			If kis_running = 1 Or settings.GetValue("EnableSelfProtection") = 1 Then
 				If disabled <> 1 Then
-					If IsHandleCreated Then BeginInvoke(Sub()
+					post_to_window(Sub()
 						Button1.Enabled = False
 						Button2.Enabled = False
 						Button3.Enabled = False
@@ -41,7 +50,7 @@ Partial Public Class KTU2
 	
 			If kis_running = 0 And settings.GetValue("EnableSelfProtection") = 0 Then
 				If disabled <> 0 Then
-					If IsHandleCreated Then BeginInvoke(Sub()
+					post_to_window(Sub()
 						Button1.Enabled = True
 						Button2.Enabled = True
 						Button3.Enabled = True
@@ -86,7 +95,7 @@ Partial Public Class KTU2
 					If check_proc = 2 Then
 						check_proc = 0
 						If disabled <> 2 Then
-							If IsHandleCreated Then BeginInvoke(Sub()
+							post_to_window(Sub()
 								Label17.Text = running
 								Label17.ForeColor = Color.Black
 							End Sub)
@@ -96,7 +105,7 @@ Partial Public Class KTU2
 						If kis_running = 0 Then
 							' Mono's text box breaks when two threads change it, so the log lines of this
 							' thread are added on the window's thread.
-							If IsHandleCreated Then BeginInvoke(Sub() RichTextBox1.AppendText("***********************" & vbcr & running & vbcr & DateTime.Now & vbcr & vbcr))
+							post_to_window(Sub() RichTextBox1.AppendText("***********************" & vbcr & running & vbcr & DateTime.Now & vbcr & vbcr))
 							' Log file number 1 is shared by every worker. write_to_file stays 1
 							' while it is open, and the other workers wait on it.
 							If File.Exists(ktu_root & "\logs.txt") = True Then
@@ -120,16 +129,16 @@ Partial Public Class KTU2
 			Next theProcess
 			If check_proc < 1 Then
 				If Seven <> 0 Then
-					If IsHandleCreated Then BeginInvoke(Sub()
+					post_to_window(Sub()
 						Label17.Text = not_running
 						Label17.ForeColor = Color.Red
 					End Sub)
 					disabled = 0
 				Else
-					If IsHandleCreated Then BeginInvoke(Sub() Label17.Text = "")
+					post_to_window(Sub() Label17.Text = "")
 				End If
 				If kis_running = 1 Then
-					If IsHandleCreated Then BeginInvoke(Sub() RichTextBox1.AppendText("***********************" & vbcr & not_running & vbcr & DateTime.Now & vbcr & vbcr))
+					post_to_window(Sub() RichTextBox1.AppendText("***********************" & vbcr & not_running & vbcr & DateTime.Now & vbcr & vbcr))
 					If File.Exists(ktu_root & "\logs.txt") = True Then
 						Do Until write_to_file <> 1
 							Thread.Sleep(1000)
@@ -153,13 +162,13 @@ skip:
 				Thread.Sleep(2000)
 				If check_proc <> 1 Then Exit Do
 				check_proc = 0
-				If IsHandleCreated Then BeginInvoke(Sub()
+				post_to_window(Sub()
 					Label17.Text = half_running
 					Label17.ForeColor = Color.DarkRed
 				End Sub)
 				disabled = 1
 				If kis_running = 0 Then
-					If IsHandleCreated Then BeginInvoke(Sub() RichTextBox1.AppendText("***********************" & vbcr & half_running & vbcr & DateTime.Now & vbcr & vbcr))
+					post_to_window(Sub() RichTextBox1.AppendText("***********************" & vbcr & half_running & vbcr & DateTime.Now & vbcr & vbcr))
 					If File.Exists(ktu_root & "\logs.txt") = True Then
 						Do Until write_to_file <> 1
 							Thread.Sleep(1000)
@@ -180,11 +189,7 @@ skip:
 	End Sub
 	Public Sub dowork_sp()
 		' Turns off the cross-thread check for the whole form, so the other worker threads can set
-		' control properties directly. This one and the two above post their changes to the
-		' window's thread, since Mono's text drawing breaks when two threads draw at once. They
-		' post without waiting: these threads start in Load, when Mono's Invoke would still run
-		' the change on the calling thread, and a click waiting on logs.txt cannot stall them.
-		' Once the window is closed it has no handle, and nothing is posted.
+		' control properties directly. This one and the two above use post_to_window instead.
 		CheckForIllegalCrossThreadCalls = False
 		If AV_installed = 0 Then GoTo tray_check
 		' Starts from the current registry value, so the state already in place at startup is not
@@ -198,7 +203,7 @@ skip:
 				Do Until Me.Width = 703
 					If AV_installed <> 0 Then
 						If settings.GetValue("EnableSelfProtection") = 1 Then
-							If IsHandleCreated Then BeginInvoke(Sub() Label104.Text = SelfProtectionEnabled)
+							post_to_window(Sub() Label104.Text = SelfProtectionEnabled)
 							If old_SP_setting = 0 Then
 								If File.Exists(ktu_root & "\logs.txt") = True Then
 									Do Until write_to_file <> 1
@@ -209,16 +214,16 @@ skip:
 								Else
 									FileOpen(1, ktu_root & "\logs.txt", OpenMode.Output)
 								End If
-								If IsHandleCreated Then BeginInvoke(Sub() RichTextBox1.AppendText("***********************" & vbcr & SelfProtectionEnabled & vbcr & DateTime.Now & vbcr & vbcr))
+								post_to_window(Sub() RichTextBox1.AppendText("***********************" & vbcr & SelfProtectionEnabled & vbcr & DateTime.Now & vbcr & vbcr))
 								WriteLine(1, SelfProtectionEnabled & vbcr & DateTime.Now & vbcr & vbcr)
 								FileClose(1)
 		    
 								write_to_file = 0
 							End If
-							If IsHandleCreated Then BeginInvoke(Sub() Label104.ForeColor = Color.Black)
+							post_to_window(Sub() Label104.ForeColor = Color.Black)
 							old_SP_setting = 1
 						Else
-							If IsHandleCreated Then BeginInvoke(Sub() Label104.Text = SelfProtectionDisabled)
+							post_to_window(Sub() Label104.Text = SelfProtectionDisabled)
 							If old_SP_setting = 1 Then
 								If File.Exists(ktu_root & "\logs.txt") = True Then
 									Do Until write_to_file <> 1
@@ -229,13 +234,13 @@ skip:
 								Else
 									FileOpen(1, ktu_root & "\logs.txt", OpenMode.Output)
 								End If
-								If IsHandleCreated Then BeginInvoke(Sub() RichTextBox1.AppendText("***********************" & vbcr & SelfProtectionDisabled & vbcr & DateTime.Now & vbcr & vbcr))
+								post_to_window(Sub() RichTextBox1.AppendText("***********************" & vbcr & SelfProtectionDisabled & vbcr & DateTime.Now & vbcr & vbcr))
 								WriteLine(1, SelfProtectionDisabled & vbcr & DateTime.Now & vbcr & vbcr)
 								FileClose(1)
 		    
 								write_to_file = 0
 							End If
-							If IsHandleCreated Then BeginInvoke(Sub() Label104.ForeColor = Color.Red)
+							post_to_window(Sub() Label104.ForeColor = Color.Red)
 							old_SP_setting = 0
 						End If
 					End If
@@ -257,8 +262,8 @@ tray_check:
 					End If
 				Loop
 			Case Else
-				If IsHandleCreated Then BeginInvoke(Sub() Label50.Visible = True)
-				If IsHandleCreated Then BeginInvoke(Sub() Label104.Text = SelfProtectionDisabled)
+				post_to_window(Sub() Label50.Visible = True)
+				post_to_window(Sub() Label104.Text = SelfProtectionDisabled)
 		End Select
 	End Sub
 	Public Sub dowork_TraceRoot()
