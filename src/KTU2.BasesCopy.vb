@@ -448,7 +448,7 @@ copy_a_bases:
     ''' <summary>
     ''' Shows GroupBox31 and sets gsi_ to 1.
     ''' </summary>
-    Private Sub Label40_Click_1(sender As System.Object, e As System.EventArgs) Handles Label40.Click
+    Private Sub Label40_Click(sender As System.Object, e As System.EventArgs) Handles Label40.Click
         Label40.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Bold, GraphicsUnit.Point, CType(204, Byte))
         Label49.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
         Button23.Location = New Point(200, 188)
@@ -536,7 +536,7 @@ copy_a_bases:
 
     End Sub
 
-    Private Sub Button19_Click_1(sender As System.Object, e As System.EventArgs) Handles Button19.Click
+    Private Sub Button19_Click(sender As System.Object, e As System.EventArgs) Handles Button19.Click
         My.Forms.Option_.ShowDialog()
     End Sub
 
@@ -654,7 +654,7 @@ L0:
     End Sub
 
     ''' <summary>
-    ''' Shows GroupBox31 and sets gsi_ to 0, the file-versions twin of Label40_Click_1.
+    ''' Shows GroupBox31 and sets gsi_ to 0, the file-versions twin of Label40_Click.
     ''' </summary>
     Private Sub Label49_Click(sender As System.Object, e As System.EventArgs) Handles Label49.Click
         Label49.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Bold, GraphicsUnit.Point, CType(204, Byte))
@@ -687,7 +687,7 @@ L0:
     End Sub
 
     ''' <summary>
-    ''' Toggles the height between y and 665, where KISTweakUtil2_Resize shows the performance test,
+    ''' Toggles the height between y and 665, where KTU2_Resize shows the performance test,
     ''' and turns the arrow the way big_x turns PictureBox2's.
     ''' </summary>
     Private Sub PictureBox3_Click(sender As Object, e As EventArgs) Handles PictureBox3.Click

@@ -9,7 +9,7 @@ Imports System.Drawing.Drawing2D
 Partial Public Class KTU2
     Inherits System.Windows.Forms.Form
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub KTU2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' CreateSubKey opens the key when it already exists. Later starts therefore neither fail
         ' here nor lose values stored under KTU.
         SOFTWARE.CreateSubKey("KTU")

@@ -300,7 +300,7 @@ Partial Public Class KTU2
         End If
     End Sub
 
-    Private Sub Label33_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles About.Click
+    Private Sub About_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles About.Click
 
         about_()
 
@@ -310,7 +310,7 @@ Partial Public Class KTU2
     ''' The controls below are positioned from x and y and from the current size, and k scales the
     ''' offsets. The handler runs on every Resize event, not just once.
     ''' </summary>
-    Private Sub KISTweakUtil2_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub KTU2_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
         Me.Width = Me.Width
         Me.Height = Me.Height
         ' Me.Height - Me.Height is always 0, so both buttons sit 3 units from the top. Their X
@@ -338,7 +338,7 @@ Partial Public Class KTU2
         End If
     End Sub
 
-    Private Sub KISTweakUtil2_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub KTU2_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' If help.Kill or newThread_traces_.Abort raises an error, On Error Resume Next moves on
         ' to the next line, so Dispose is still reached.
         On Error Resume Next
