@@ -24,8 +24,8 @@ Partial Public Class KTU2
 
         old_ktu_root = ""
 
-        ' Seven = 0 aborts the copy but still passes through the common exit at a.
-        If Seven = 0 Then
+        ' generation = 0 aborts the copy but still passes through the common exit at a.
+        If generation = 0 Then
             MessageBox.Show(ktu & " " & ErrorCopyBases_AV_not_found, Information, MessageBoxButtons.OK, MessageBoxIcon.Error)
             GoTo a
         End If
@@ -212,10 +212,10 @@ back24444:
         ToolStripProgressBar1.Step = 40
         ToolStripProgressBar1.PerformStep()
 
-        If Seven < 8 Then
+        If generation < 8 Then
 
             FileOpen(1, "av-i386-0607g.xml", OpenMode.Input)
-            If Seven = 6 Then
+            If generation = 6 Then
                 Seek(1, 57)
                 Input(1, q_bases)
                 q_bases = q_bases(13)
@@ -229,7 +229,7 @@ back24444:
         Else
             ChDir("stat")
             Dim st_pos As Short
-            If Seven = 8 Or Seven = 9 Then
+            If generation = 8 Or generation = 9 Then
                 FileOpen(1, "kdbi386.stt", OpenMode.Input)
             Else
                 FileOpen(1, "kdb.stt", OpenMode.Input)

@@ -92,9 +92,9 @@ Partial Public Class KTU2
     End Sub
 
     Private Sub Label4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label4.Click
-        ' On Seven >= 8 the page still opens, but its radio buttons and apply button are hidden.
+        ' On generation >= 8 the page still opens, but its radio buttons and apply button are hidden.
         ' The notice text and flashing label tell the user the option does not apply.
-        If Seven >= 8 Then
+        If generation >= 8 Then
             Dim upd1 As New Thread(AddressOf av_name_fly)
             upd1.Start()
             RadioButton3.Visible = False
@@ -154,9 +154,9 @@ Partial Public Class KTU2
         GroupBox10.Visible = False
         GroupBox13.Visible = False
         GroupBox16.Visible = False
-        ' Only the supported branch moves Button4 and changes the menu fonts. When Seven >= 8, the
+        ' Only the supported branch moves Button4 and changes the menu fonts. When generation >= 8, the
         ' bold highlight stays on whichever label had it before.
-        If Seven < 8 Then
+        If generation < 8 Then
             Button4.Location = New Point(200, 188)
             Label9.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Bold, GraphicsUnit.Point, CType(204, Byte))
             Label3.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
@@ -213,7 +213,7 @@ Partial Public Class KTU2
 
     Private Sub Label11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label11.Click
         ' Used as a flag: 0 means the option applies, and 1 hides the controls and flashes the
-        ' notice. It is 0 only when Seven is 8 or 9 and ProductType_ is "kis".
+        ' notice. It is 0 only when generation is 8 or 9 and ProductType_ is "kis".
         Dim a33 As Byte
         Button9.Location = New Point(200, 188)
         GroupBox9.Visible = True
@@ -232,7 +232,7 @@ Partial Public Class KTU2
         Label5.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
         Label9.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
         Label10.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
-        If Seven = 8 Or Seven = 9 Then
+        If generation = 8 Or generation = 9 Then
             If ProductType_ = "kis" Then
                 a33 = 0
                 ' Or does not short-circuit, so GetValue may be called three times here.

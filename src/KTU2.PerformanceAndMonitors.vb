@@ -295,7 +295,7 @@ Partial Public Class KTU2
     ''' </summary>
     Public Sub reports_()
         Dim second_l, minute_l As Integer
-        If Seven = 0 Then Exit Sub
+        If generation = 0 Then Exit Sub
 
         Dim second_interval, minute_interval As Short
         Dim report1, root As String
@@ -317,7 +317,7 @@ Partial Public Class KTU2
             ' "C:\Users\...".
             report1 = Mid(report, 1, 3)
             root = Mid(TraceRoot, 1, 3)
-            If Seven = 6 Then
+            If generation = 6 Then
                 Dim z As Short
                 z = environment1.GetValue("Build")
                 ' Product family 6 builds up to 411 keep traces on the product drive, so that
@@ -616,7 +616,7 @@ Partial Public Class KTU2
 
     Private Sub Label52_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label52.MouseHover
 
-        If Seven = 8 And Not ProductType_.ToLower = "kav" Then
+        If generation = 8 And Not ProductType_.ToLower = "kav" Then
 
             ToolTip1.SetToolTip(Label52, UnavialableWhenKIS8_Installed1 + Chr(13) + Chr(13) + UnavialableWhenKIS8_Installed2 + Chr(13) + UnavialableWhenKIS8_Installed3)
             ToolTip1.ToolTipTitle = tooltip_help
@@ -636,8 +636,8 @@ Partial Public Class KTU2
     ''' </summary>
     Public Sub dowork_sig_()
 
-        If Seven = 0 Then Exit Sub
-        If Seven < 8 Then Exit Sub
+        If generation = 0 Then Exit Sub
+        If generation < 8 Then Exit Sub
 
         Dim last As String
         Dim SOFTWARE1 As RegistryKey
@@ -703,7 +703,7 @@ Partial Public Class KTU2
                 last = last_msb
                 fileNum = FreeFile()
 
-                If Seven = 8 Or Seven = 9 Then
+                If generation = 8 Or generation = 9 Then
                     FileOpen(fileNum, DataRoot + "\Bases\stat\kdbi386.stt", OpenMode.Input)
                 Else
                     FileOpen(fileNum, DataRoot + "\Bases\stat\kdb.stt", OpenMode.Input)

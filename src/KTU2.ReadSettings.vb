@@ -18,7 +18,7 @@ Partial Public Class KTU2
         build = environment1.GetValue("Build")
 
         If build <> 0 Then
-            Seven = 6
+            generation = 6
         Else
             ' Each later probe tries the native path when bit64 is 0 and the Wow6432Node path
             ' otherwise. The order is AVP7, AVP8, AVP80, then AVP9, and the first non-zero Build
@@ -29,8 +29,8 @@ Partial Public Class KTU2
                 build = environment1.GetValue("Build")
 
                 If build <> 0 Then
-                    Seven = 7
-                    GoTo skkip
+                    generation = 7
+                    GoTo generation_found
                 Else
                     GoTo TryV8
                 End If
@@ -40,8 +40,8 @@ Partial Public Class KTU2
             build = environment1.GetValue("Build")
 
             If build <> 0 Then
-                Seven = 7
-                GoTo skkip
+                generation = 7
+                GoTo generation_found
             End If
 TryV8:
             If bit64 = 0 Then
@@ -49,8 +49,8 @@ TryV8:
                 build = environment1.GetValue("Build")
 
                 If build <> 0 Then
-                    Seven = 8
-                    GoTo skkip
+                    generation = 8
+                    GoTo generation_found
                 Else
                     GoTo TryV8_1
                 End If
@@ -60,10 +60,10 @@ TryV8:
             build = environment1.GetValue("Build")
 
             If build <> 0 Then
-                Seven = 8
-                GoTo skkip
+                generation = 8
+                GoTo generation_found
             End If
-' From here on both branches set Seven to 0 on a miss instead of jumping ahead. This lets control
+' From here on both branches set generation to 0 on a miss instead of jumping ahead. This lets control
 ' fall through to the AVP9 probe.
 TryV8_1:
             If bit64 = 0 Then
@@ -71,49 +71,49 @@ TryV8_1:
                 build = environment1.GetValue("Build")
 
                 If build <> 0 Then
-                    Seven = 8.1
-                    GoTo skkip
+                    generation = 8.1
+                    GoTo generation_found
                 Else
-                    Seven = 0
+                    generation = 0
                 End If
             Else
                 environment1 = Registry.LocalMachine.OpenSubKey("SOFTWARE\Wow6432Node\KasperskyLab\protected\AVP80\environment", True)
                 build = environment1.GetValue("Build")
 
                 If build <> 0 Then
-                    Seven = 8.1
-                    GoTo skkip
+                    generation = 8.1
+                    GoTo generation_found
                 Else
-                    Seven = 0
+                    generation = 0
                 End If
             End If
 
             ' Only the AVP9 probe decides whether any suite counts as installed. A miss here
-            ' leaves Seven at 0.
+            ' leaves generation at 0.
             If bit64 = 0 Then
                 environment1 = Registry.LocalMachine.OpenSubKey("SOFTWARE\KasperskyLab\protected\AVP9\environment", True)
                 build = environment1.GetValue("Build")
 
                 If build <> 0 Then
-                    Seven = 9
+                    generation = 9
                 Else
-                    Seven = 0
+                    generation = 0
                 End If
             Else
                 environment1 = Registry.LocalMachine.OpenSubKey("SOFTWARE\Wow6432Node\KasperskyLab\protected\AVP9\environment", True)
                 build = environment1.GetValue("Build")
 
                 If build <> 0 Then
-                    Seven = 9
+                    generation = 9
                 Else
-                    Seven = 0
+                    generation = 0
                 End If
             End If
 
             ' With no generation found, the navigation labels are disabled, the status texts are
             ' cleared and the method leaves early. This way none of the reads below run against
             ' handles that were never opened for this generation.
-            If Seven = 0 Then
+            If generation = 0 Then
                 AV_installed = 0
                 Label1.Enabled = False
                 Label2.Enabled = False
@@ -130,14 +130,14 @@ TryV8_1:
                 Exit Sub
             End If
         End If
-' Every successful probe arrives here with Seven set and environment1 left open on the matching
+' Every successful probe arrives here with generation set and environment1 left open on the matching
 ' environment key. The later reads of dataroot, Report, Localization, ProductName and ProductRoot
 ' depend on that key.
-skkip:
+generation_found:
 
         ' Generation 6 hides the emulation controls and two buttons, and it uses the unprotected
         ' AVP6 key tree.
-        If Seven = 6 Then
+        If generation = 6 Then
             LinkLabel6.Text = VeryOldVersion1
             Label16.Text = unselectable2
             Label33.Text = ""
@@ -169,7 +169,7 @@ skkip:
 
         ' Each generation block reassigns the same handles, all opened writable. A handle that
         ' this generation does not open keeps whatever it held before.
-        If Seven = 7 Then
+        If generation = 7 Then
             If bit64 = 0 Then
                 settings = Registry.LocalMachine.OpenSubKey("SOFTWARE\KasperskyLab\protected\AVP7\settings", True)
                 data = Registry.LocalMachine.OpenSubKey("SOFTWARE\KasperskyLab\protected\AVP7\data", True)
@@ -195,7 +195,7 @@ skkip:
 
         ' Only generations 8 and 9 open Scan_Vulnerabilities. Generations 8, 8.1 and 9 open
         ' rollback_KIS. Generations 6 and 7 open neither.
-        If Seven = 8 Then
+        If generation = 8 Then
             If bit64 = 0 Then
                 settings = Registry.LocalMachine.OpenSubKey("SOFTWARE\KasperskyLab\protected\AVP8\settings", True)
                 data = Registry.LocalMachine.OpenSubKey("SOFTWARE\KasperskyLab\protected\AVP8\data", True)
@@ -221,7 +221,7 @@ skkip:
         End If
 
 
-        If Seven = 8.1 Then
+        If generation = 8.1 Then
             If bit64 = 0 Then
                 settings = Registry.LocalMachine.OpenSubKey("SOFTWARE\KasperskyLab\protected\AVP80\settings", True)
                 data = Registry.LocalMachine.OpenSubKey("SOFTWARE\KasperskyLab\protected\AVP80\data", True)
@@ -246,7 +246,7 @@ skkip:
 
 
         ' This also covers generation 9, the only detected value above 8.1.
-        If Seven > 8.1 Then
+        If generation > 8.1 Then
             If bit64 = 0 Then
                 settings = Registry.LocalMachine.OpenSubKey("SOFTWARE\KasperskyLab\protected\AVP9\settings", True)
                 data = Registry.LocalMachine.OpenSubKey("SOFTWARE\KasperskyLab\protected\AVP9\data", True)
@@ -273,7 +273,7 @@ skkip:
 
 
         ' This applies to generations 6 and 7.
-        If Seven < 8 Then
+        If generation < 8 Then
             Label34.Text = unselectable1
             Button9.Visible = False
         End If
@@ -383,7 +383,7 @@ skkip:
         newThread_traces_.Start()
 
         ' This applies to generation 8 and above.
-        If Seven > 7 Then
+        If generation > 7 Then
             Label104.Cursor = Cursors.Default
 
         End If

@@ -292,15 +292,15 @@ Partial Public Class KTU2
     End Sub
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         ' Any failure, such as AVPGUI.Controller not being creatable, jumps to the "not running"
-        ' message. Seven = 8 and any value other than 6 or 7 also show that message. Values 6 and
+        ' message. generation = 8 and any value other than 6 or 7 also show that message. Values 6 and
         ' 7 send the same command.
         On Error GoTo okay
-        If Seven = 8 Then GoTo okay
-        If Seven = 7 Then
+        If generation = 8 Then GoTo okay
+        If generation = 7 Then
             Dim AvpController As Object
             AvpController = CreateObject("AVPGUI.Controller")
             AvpController.DoCommand("configure:File_Monitoring")
-        ElseIf Seven = 6 Then
+        ElseIf generation = 6 Then
             Dim AvpController As Object
             AvpController = CreateObject("AVPGUI.Controller")
             AvpController.DoCommand("configure:File_Monitoring")
@@ -332,8 +332,8 @@ okay:       MessageBox.Show(AntivirusNotRunning1 & vbCr & AntivirusNotRunning2, 
         Shell(ProductRoot & "\avp.exe", AppWinStyle.Hide, False, -1)
     End Sub
     Private Sub Label75_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label75.MouseHover
-        ' No tooltip is set while Seven is 0.
-        If Seven = 0 Then Exit Sub
+        ' No tooltip is set while generation is 0.
+        If generation = 0 Then Exit Sub
         ' This product check is case-sensitive. Label22_Click lowercases ProductType_ before
         ' comparing.
         If ProductType_ = "kis" Or ProductType_ = "wks" Then

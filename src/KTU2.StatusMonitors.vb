@@ -128,7 +128,7 @@ Partial Public Class KTU2
 				End If
 			Next theProcess
 			If check_proc < 1 Then
-				If Seven <> 0 Then
+				If generation <> 0 Then
 					post_to_window(Sub()
 						Label17.Text = not_running
 						Label17.ForeColor = Color.Red

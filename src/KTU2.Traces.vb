@@ -111,17 +111,17 @@ cont2:
         On Error GoTo Shell1
         If (My.Computer.Info.OSFullName & vbCrLf & "Version " & My.Computer.Info.OSVersion).ToLower Like "*vista*" = True Then
         End If
-        ' Seven selects the settings page to open. 8 opens nothing, 7 opens SelfDefence and 6
+        ' generation selects the settings page to open. 8 opens nothing, 7 opens SelfDefence and 6
         ' opens Service. Any other value, or an error creating the COM object, falls through to
         ' the prompt.
-        If Seven = 8 Then : Exit Sub : End If
-        If Seven = 7 Then
+        If generation = 8 Then : Exit Sub : End If
+        If generation = 7 Then
             Dim idloader As Object
             idloader = CreateObject("AVPGUI.Controller")
             idloader.DoCommand("configure:SelfDefence")
             Exit Sub
         End If
-        If Seven = 6 Then
+        If generation = 6 Then
             Dim idloader As Object
             idloader = CreateObject("AVPGUI.Controller")
             idloader.DoCommand("configure:Service")

@@ -406,7 +406,7 @@ Partial Public Class KTU2
     Dim error_ As String
     Public x As Single
     Public y As Single
-    Public Seven As Double
+    Public generation As Double
     Public environment1 As RegistryKey
     Public settings As RegistryKey
     Public data As RegistryKey

@@ -3,10 +3,10 @@ Public Class GenerationTests
     ''' Starts on the given generation and checks what read_AV_settings read from the stand-in's
     ''' values (install.vb) into the pages.
     ''' </summary>
-    Private Function Start_On(ByVal generation As String, ByVal seven As Double) As KTU2
+    Private Function Start_On(ByVal generation As String, ByVal number As Double) As KTU2
         Install(generation)
         Dim form = Start()
-        Assert.Equal(seven, form.Seven)
+        Assert.Equal(number, form.generation)
         Assert.Equal(Caption("DesignedFor") & " Internet Security Suite " & generation, form.Label75.Text)
         Assert.True(form.RadioButton2.Checked)
         Assert.True(form.RadioButton3.Checked)

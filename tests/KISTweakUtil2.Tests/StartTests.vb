@@ -5,7 +5,7 @@ Public Class StartTests
         ' Started in another folder, as a shortcut may: the captions still come from the program's.
         Dim form = Start(Root)
         Assert.True(form.Visible)
-        Assert.Equal(0, form.Seven)
+        Assert.Equal(0, form.generation)
         Assert.Equal(0, form.AV_installed)
         Assert.False(form.Label1.Enabled)
         Assert.False(form.Label20.Enabled)
