@@ -12,7 +12,6 @@ Public NotInheritable Class AboutBox1
     ''' it to 0.
     ''' </summary>
     Public closing_ As Short
-    Private Declare Sub sapiSleep Lib "kernel32" Alias "Sleep" (ByVal dwMilliseconds As Integer)
 
     Private Sub AboutBox1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -96,7 +95,7 @@ Public NotInheritable Class AboutBox1
             ' 45 steps of 0.02 from 1 end near 0.1 after about 450 ms.
             For a = 1 To 45
                 Opacity = Opacity - 0.02
-                sapiSleep(10)
+                Thread.Sleep(10)
                 Me.Refresh()
 
             Next
