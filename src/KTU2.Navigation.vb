@@ -2,8 +2,6 @@ Imports Microsoft.Win32
 Imports System.ServiceProcess
 Imports System.ComponentModel
 Imports System.Threading
-Imports KIS_Tweak_Util_2.KIS.ServiceProtection
-Imports KIS_Tweak_Util_2.KIS.TraceToFile
 Partial Public Class KTU2
     Inherits Form
 
