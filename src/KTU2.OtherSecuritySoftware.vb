@@ -8,7 +8,7 @@ Imports System.Runtime.InteropServices
 
 Partial Public Class KTU2
     Inherits System.Windows.Forms.Form
-#Region "Others Part 2"
+#Region "Others AV"
     'Others AV
     Public Sub dowork_Others_AV()
         System.Threading.Thread.Sleep(500)
