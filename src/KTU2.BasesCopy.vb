@@ -15,139 +15,110 @@ Partial Public Class KTU2
         If manual_copy <> 1 Then
             If planed_bases_copy_folder <> "" Then
                 If after_update_ = 1 Then
-                    GoTo back24444
+                    GoTo start_copy
                 End If
             Else
-                GoTo copy_a_bases
+                GoTo no_planned_folder
             End If
         End If
 
         old_ktu_root = ""
 
-        ' generation = 0 aborts the copy but still passes through the common exit at a.
+        ' generation = 0 aborts the copy but still passes through the common exit at finish.
         If generation = 0 Then
             MessageBox.Show(ktu & " " & ErrorCopyBases_AV_not_found, Information, MessageBoxButtons.OK, MessageBoxIcon.Error)
-            GoTo a
+            GoTo finish
         End If
 
         On Error Resume Next
 
         Dim dialogRes As DialogResult
 
-        Dim id As String
-        Dim diPE As String
-        Dim bp_state As Short
+        Dim source_folder As String
+        Dim system_root As String
+        Dim in_program_folder As Short
 
-        Dim data As String
+        Dim backup_folder As String
 
-        Dim tt_ As DateTime
-        tt_ = Date.Now
-
-        Dim bpath As String
-
-        Dim ktu_root_key As RegistryKey
-        ktu_root_key = Registry.LocalMachine.OpenSubKey("SOFTWARE\KTU", True)
-
-        Dim afolder As String = ktu_root_key.GetValue("copy_of_bases")
-        bpath = ""
+        backup_folder = ""
 
         Dim res As Integer
-        Dim read_msg As String
-        Dim msg_str_input As String
-        Dim msg_str_input_1 As String
 
-        Dim k_ As String
-        Dim k2_ As String
+        Dim copy_folder As String
+        Dim copy_file As String
         Dim skey As RegistryKey
         Dim ktu_key As RegistryKey
 
         Dim suc_msg As String
 
-        Dim brr_temp As String
-
-        Dim nul_str As String
-        nul_str = ""
-
-        brr_temp = ktu_root
-
         old_ktu_root = ktu_root
 
-        ' Yes (6) copies under ktu_root with no picker, and bp_state = 1 stops that folder from
-        ' being saved as the backup folder. No opens the picker.
-        itype2 = MsgBox(msg_cb, MsgBoxStyle.Question + MsgBoxStyle.YesNo, ktu)
-        If itype2 <> 6 Then GoTo back24
+        ' Yes copies under ktu_root with no picker, and in_program_folder = 1 stops that folder
+        ' from being saved as the backup folder. No opens the picker.
+        res = MsgBox(msg_cb, MsgBoxStyle.Question + MsgBoxStyle.YesNo, ktu)
+        If res <> MsgBoxResult.Yes Then GoTo use_saved_folder
 
-        bp_state = 1
+        in_program_folder = 1
 
         ChDir(ktu_root)
 
-        GoTo L1
+        GoTo check_existing
 
-back24:
+use_saved_folder:
         On Error Resume Next
 
-        Dim ktu_root_key1 As RegistryKey
-        ktu_root_key1 = Registry.LocalMachine.OpenSubKey("SOFTWARE\KTU", True)
+        Dim ktu_root_key As RegistryKey
+        ktu_root_key = Registry.LocalMachine.OpenSubKey("SOFTWARE\KTU", True)
 
-        Dim afolder1 As String = ktu_root_key1.GetValue("copy_of_bases")
-        If afolder1 = "" Then GoTo back25
+        Dim saved_folder As String = ktu_root_key.GetValue("copy_of_bases")
+        If saved_folder = "" Then GoTo pick_folder
 
-        bpath = afolder1
+        backup_folder = saved_folder
 
-        If Directory.Exists(afolder1) Then GoTo back25
+        If Directory.Exists(saved_folder) Then GoTo pick_folder
         If dialogRes = DialogResult.OK Then
-            Directory.CreateDirectory(afolder1)
+            Directory.CreateDirectory(saved_folder)
 
-            If Directory.Exists(afolder1) = False Then GoTo back27
-            bpath = afolder1
+            If Directory.Exists(saved_folder) = False Then GoTo read_only
+            backup_folder = saved_folder
 
         End If
 
-back25:
+pick_folder:
 
         FolderBrowserDialog1.Description = FolderBrowserDialog1Description
-        FolderBrowserDialog1.SelectedPath = bpath
-
-        Dim chdir_status As String
-
-        Dim chdir_retry As String
-        chdir_retry = ""
+        FolderBrowserDialog1.SelectedPath = backup_folder
 
         Dim result_Fold As DialogResult
         result_Fold = FolderBrowserDialog1.ShowDialog()
 
         ' Cancel copies nothing, yet the exit still writes delta.
         If result_Fold = DialogResult.Cancel Then
-            GoTo a
+            GoTo finish
         Else
-            bpath = FolderBrowserDialog1.SelectedPath
+            backup_folder = FolderBrowserDialog1.SelectedPath
         End If
-
-        chdir_status = chdir_retry
 
         ' An empty selection falls back to ktu_root.
-        If bpath = "" Then
-            bpath = brr_temp
-            ChDir(bpath)
+        If backup_folder = "" Then
+            backup_folder = ktu_root
+            ChDir(backup_folder)
         Else
-            ChDir(bpath)
+            ChDir(backup_folder)
         End If
 
-        msg_str_input = make_copy
-        res = MsgBox(msg_str_input, MsgBoxStyle.Question + MsgBoxStyle.YesNo, window_title)
+        res = MsgBox(make_copy, MsgBoxStyle.Question + MsgBoxStyle.YesNo, window_title)
         ' No returns to the picker.
-        If res <> 6 Then GoTo back25
-L1:
+        If res <> MsgBoxResult.Yes Then GoTo pick_folder
+check_existing:
         ' An existing copy_of_bases is overwritten only after the user confirms. No returns to the
         ' picker.
-        If Directory.Exists("copy_of_bases") = False Then GoTo K
+        If Directory.Exists("copy_of_bases") = False Then GoTo write_probe
 
-        read_msg = FolderExist1 & vbCr & vbCr & FolderExist2
-        msg_str_input_1 = window_title
-        res = MsgBox(read_msg, MsgBoxStyle.Question + MsgBoxStyle.YesNo, msg_str_input_1)
+        res = MsgBox(FolderExist1 & vbCr & vbCr & FolderExist2, MsgBoxStyle.Question + MsgBoxStyle.YesNo, window_title)
 
-        If res <> 6 Then GoTo back25
-K:
+        If res <> MsgBoxResult.Yes Then GoTo pick_folder
+write_probe:
         On Error Resume Next
         ' Write probe: the scratch file is opened in the current folder and checked after 2 s. If
         ' it is missing, the folder is treated as read-only and the user goes back to the folder
@@ -155,56 +126,56 @@ K:
         FileOpen(2, "_temp_cp.tmp", OpenMode.Random)
         System.Threading.Thread.Sleep(2000)
 
-        If File.Exists("_temp_cp.tmp") Then GoTo L2
+        If File.Exists("_temp_cp.tmp") Then GoTo probe_done
 
-back27:
+read_only:
 
         MessageBox.Show(read_only_message, Information, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         On Error Resume Next
-        GoTo back25
+        GoTo pick_folder
 
-L2:
+probe_done:
         FileClose(2)
         File.Delete("_temp_cp.tmp")
-back24444:
+start_copy:
 
         ' A planned folder that cannot be entered ends the copy at the common exit.
         If after_update_ = 1 Then
-            On Error GoTo a
+            On Error GoTo finish
             ChDir(planed_bases_copy_folder)
         End If
 
         On Error Resume Next
 
-        diPE = OS_patch.GetValue("SystemRoot")
+        system_root = OS_patch.GetValue("SystemRoot")
 
         ToolStripProgressBar1.Visible = True
 
-        ' k_ keeps the absolute target path, because the working folder changes many times before
-        ' the copies finish.
+        ' copy_folder keeps the absolute target path, because the working folder changes many
+        ' times before the copies finish.
         Directory.CreateDirectory("copy_of_bases")
         ChDir("copy_of_bases")
 
-        k_ = CurDir()
+        copy_folder = CurDir()
 
         ' Only relative ChDir steps move through DataRoot. Data and bases must be siblings, and
         ' each ".." below depends on the folder the previous steps left current.
         ChDir(DataRoot)
         ChDir("Data")
 
-        id = CurDir()
+        source_folder = CurDir()
         ToolStripProgressBar1.Step = 12
         ToolStripProgressBar1.PerformStep()
 
-        ' Data and bases are merged flat into k_ with overwrite on, so a later file with the same
-        ' name replaces an earlier one.
-        My.Computer.FileSystem.CopyDirectory(id, k_, True)
+        ' Data and bases are merged flat into copy_folder with overwrite on, so a later file with
+        ' the same name replaces an earlier one.
+        My.Computer.FileSystem.CopyDirectory(source_folder, copy_folder, True)
 
         ChDir("..")
         ChDir("bases")
-        id = CurDir()
+        source_folder = CurDir()
 
-        My.Computer.FileSystem.CopyDirectory(id, k_, True)
+        My.Computer.FileSystem.CopyDirectory(source_folder, copy_folder, True)
         ' A step above that failed leaves no usable copy: it is reported, and not as done.
         If Err.Number <> 0 Then GoTo copy_failed
 
@@ -252,23 +223,21 @@ back24444:
         ChDir("Data")
         ChDir(pr_loc2)
 
-        k2_ = k_ & "\retr.dat"
-        My.Computer.FileSystem.CopyFile("retr.dat", k2_, True)
-
-        data = ProductRoot
+        copy_file = copy_folder & "\retr.dat"
+        My.Computer.FileSystem.CopyFile("retr.dat", copy_file, True)
 
         System.Threading.Thread.Sleep(2000)
 
-        ' The whole ProductRoot tree is copied into k_, then ChDir(k_) makes every delete and Kill
-        ' below act on the copy only, never on the installed product. A file or folder that is
-        ' already absent raises an error, which Resume Next skips.
+        ' The whole ProductRoot tree is copied into copy_folder, then ChDir(copy_folder) makes every
+        ' delete and Kill below act on the copy only, never on the installed product. A file or
+        ' folder that is already absent raises an error, which Resume Next skips.
         Err.Clear()
-        My.Computer.FileSystem.CopyDirectory(data, k_, True)
+        My.Computer.FileSystem.CopyDirectory(ProductRoot, copy_folder, True)
         If Err.Number <> 0 Then GoTo copy_failed
         ToolStripProgressBar1.Step = 35
         ToolStripProgressBar1.PerformStep()
 
-        ChDir(k_)
+        ChDir(copy_folder)
 
         My.Computer.FileSystem.DeleteFile("rescuecd.zip")
         My.Computer.FileSystem.DeleteFile("opera_banner_deny.vbs")
@@ -320,49 +289,47 @@ back24444:
         ChDir(DataRoot)
         ChDir("Dskm")
 
-        id = CurDir()
+        source_folder = CurDir()
 
-        My.Computer.FileSystem.CopyDirectory(id, k_, True)
+        My.Computer.FileSystem.CopyDirectory(source_folder, copy_folder, True)
         ToolStripProgressBar1.Step = 10
         ToolStripProgressBar1.PerformStep()
 
-        ' Drivers come from SystemRoot\system32\drivers and are copied one by one into k_.
-        ChDir(diPE & "\system32\drivers")
+        ' Drivers come from SystemRoot\system32\drivers and are copied one by one into copy_folder.
+        ChDir(system_root & "\system32\drivers")
 
-        k2_ = k_ & "\klop.sys"
-        FileCopy("klop.sys", k2_)
+        copy_file = copy_folder & "\klop.sys"
+        FileCopy("klop.sys", copy_file)
 
-        k2_ = k_ & "\klin.sys"
-        FileCopy("klin.sys", k2_)
+        copy_file = copy_folder & "\klin.sys"
+        FileCopy("klin.sys", copy_file)
 
-        k2_ = k_ & "\klif.sys"
-        FileCopy("klif.sys", k2_)
+        copy_file = copy_folder & "\klif.sys"
+        FileCopy("klif.sys", copy_file)
 
-        k2_ = k_ & "\klick.sys"
-        FileCopy("klick.sys", k2_)
+        copy_file = copy_folder & "\klick.sys"
+        FileCopy("klick.sys", copy_file)
 
-        k2_ = k_ & "\kl1.sys"
-        FileCopy("kl1.sys", k2_)
+        copy_file = copy_folder & "\kl1.sys"
+        FileCopy("kl1.sys", copy_file)
 
         On Error Resume Next
 
         ToolStripProgressBar1.Step = 7
         ToolStripProgressBar1.PerformStep()
 
-        tt_ = Date.Now
-
-        suc_msg = BasesCopyDone1 & k_ & "''." & vbCr & BasesCopyDone2
+        suc_msg = BasesCopyDone1 & copy_folder & "''." & vbCr & BasesCopyDone2
 
         skey = Registry.LocalMachine.OpenSubKey("Software", True)
 
         ktu_key = skey.CreateSubKey("KTU")
         ' The chosen folder is saved only when the picker route was taken.
-        If bp_state = 0 Then ktu_key.SetValue("copy_of_bases", bpath)
+        If in_program_folder = 0 Then ktu_key.SetValue("copy_of_bases", backup_folder)
 
         If tray = 1 Then
-            NotifyIcon1.ShowBalloonTip(1000, ktu, BasesCopyDone1 & k_ & "''." & vbCr & Date.Now, ToolTipIcon.Warning)
+            NotifyIcon1.ShowBalloonTip(1000, ktu, BasesCopyDone1 & copy_folder & "''." & vbCr & Date.Now, ToolTipIcon.Warning)
         Else
-            If Path.GetFileName(My.Application.CommandLineArgs.Contains("/nomsg")) Then
+            If My.Application.CommandLineArgs.Contains("/nomsg") Then
             Else
                 MessageBox.Show(suc_msg, Information, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
@@ -372,7 +339,7 @@ back24444:
         ToolStripProgressBar1.Visible = False
 
         RichTextBox1.AppendText("***********************" & vbCr &
-                                BasesCopyDone1 & k_ & "''." & vbCr & Date.Now & vbCr & vbCr)
+                                BasesCopyDone1 & copy_folder & "''." & vbCr & Date.Now & vbCr & vbCr)
 
         ' Appends to logs.txt, or creates it on first use.
         If File.Exists(ktu_root & "\logs.txt") = True Then
@@ -381,10 +348,10 @@ back24444:
             FileOpen(1, ktu_root & "\logs.txt", OpenMode.Output)
         End If
 
-        WriteLine(1, BasesCopyDone1 & k_ & "''." & vbCr & Date.Now & vbCr & vbCr)
+        WriteLine(1, BasesCopyDone1 & copy_folder & "''." & vbCr & Date.Now & vbCr & vbCr)
 
         FileClose(1)
-        GoTo a
+        GoTo finish
 
 copy_failed:
         ToolStripProgressBar1.Value = 0
@@ -394,7 +361,7 @@ copy_failed:
 ' Common exit, also reached on error and cancel. It restores ktu_root, stores q_bases under
 ' "delta" and returns the working folder to ktu_root. After a manual run, manual_copy goes back to
 ' 0 and after_update_ is set to 1.
-a:
+finish:
 
         If old_ktu_root <> "" Then
             ktu_root = old_ktu_root
@@ -410,7 +377,7 @@ a:
 
         Exit Sub
 
-copy_a_bases:
+no_planned_folder:
         ' Blocks the calling thread for 10 s before showing the balloon.
         Thread.Sleep(10000)
         NotifyIcon1.ShowBalloonTip(1000, ktu, distonation_not_selected & vbCr & vbCr, ToolTipIcon.Warning)

@@ -355,7 +355,6 @@ Partial Public Class KTU2
     Public detected2 As String
     Public block As String
     Public bit64 As Byte
-    Public itype2 As Integer
     Public pr_loc As String
     Public pr_loc2 As String
     Public Information As String
