@@ -319,9 +319,8 @@ okay:       MessageBox.Show(AntivirusNotRunning1 & vbCr & AntivirusNotRunning2, 
             On Error Resume Next
             Shell(ProductRoot & "\avp.com", AppWinStyle.Hide, False, -1)
         Else
-            Dim y As Short = MessageBox.Show(av_not_running, ktu, MessageBoxButtons.YesNo, MessageBoxIcon.Error)
-            ' 6 is DialogResult.Yes.
-            If y = 6 Then
+            Dim answer As Short = MessageBox.Show(av_not_running, ktu, MessageBoxButtons.YesNo, MessageBoxIcon.Error)
+            If answer = DialogResult.Yes Then
                 ' avp.exe is launched from a separate thread.
                 Dim thr As New Thread(AddressOf start_avp_)
                 thr.Start()

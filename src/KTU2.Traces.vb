@@ -128,10 +128,10 @@ cont2:
             Exit Sub
         End If
 Shell1:
-        Dim c As Short
-        c = MessageBox.Show(AntivirusNotRunning1 & vbCr & AntivirusNotRunning2, ktu, MessageBoxButtons.YesNo, MessageBoxIcon.Error)
-        ' 6 is the Yes result of the dialog, and answering Yes starts avp.exe hidden.
-        If c = 6 Then
+        Dim answer As Short
+        answer = MessageBox.Show(AntivirusNotRunning1 & vbCr & AntivirusNotRunning2, ktu, MessageBoxButtons.YesNo, MessageBoxIcon.Error)
+        ' Answering Yes starts avp.exe hidden.
+        If answer = DialogResult.Yes Then
             Shell(ProductRoot & "\avp.exe", AppWinStyle.Hide)
         End If
     End Sub
