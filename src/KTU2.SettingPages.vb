@@ -292,10 +292,10 @@ Partial Public Class KTU2
     End Sub
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         ' Any failure, such as AVPGUI.Controller not being creatable, jumps to the "not running"
-        ' message. generation = 8 and any value other than 6 or 7 also show that message. Values 6 and
-        ' 7 send the same command.
-        On Error GoTo okay
-        If generation = 8 Then GoTo okay
+        ' message. generation = 8 and any value other than 6 or 7 also show that message. Values 6
+        ' and 7 send the same command.
+        On Error GoTo report_not_running
+        If generation = 8 Then GoTo report_not_running
         If generation = 7 Then
             Dim AvpController As Object
             AvpController = CreateObject("AVPGUI.Controller")
@@ -305,7 +305,8 @@ Partial Public Class KTU2
             AvpController = CreateObject("AVPGUI.Controller")
             AvpController.DoCommand("configure:File_Monitoring")
         Else
-okay:       MessageBox.Show(AntivirusNotRunning1 & vbCr & AntivirusNotRunning2, ktu, MessageBoxButtons.OK, MessageBoxIcon.Error)
+report_not_running:
+            MessageBox.Show(AntivirusNotRunning1 & vbCr & AntivirusNotRunning2, ktu, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
     End Sub
     Private Sub Label17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label17.Click

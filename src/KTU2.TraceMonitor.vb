@@ -13,7 +13,7 @@ Partial Public Class KTU2
     ''' <summary>
     ''' Polls the trace log folder every tvalue milliseconds until the form is 703 pixels wide, then
     ''' returns. The size shown feeds the auto turn-off checked against DateToTurnOff and
-    ''' auto_turn_off_2.
+    ''' turn_off_megabytes.
     ''' </summary>
     Sub do_work_traces_2()
         Dim value As Single
@@ -110,7 +110,7 @@ Partial Public Class KTU2
                     ComboBox5.Size = New Size(181, 21)
 
                     DateNow = System.DateTime.Now
-                    If DateNow > DateToTurnOff Or traces_auto_turn_off_files_size > auto_turn_off_2 Then
+                    If DateNow > DateToTurnOff Or traces_auto_turn_off_files_size > turn_off_megabytes Then
 
                         ' Moving the date a year ahead keeps the date condition from firing again
                         ' on the next poll.
@@ -153,7 +153,7 @@ Partial Public Class KTU2
 
                             ' This limit is high enough that the size test cannot pass again
                             ' during this run.
-                            auto_turn_off_2 = 999999999999999999
+                            turn_off_megabytes = 999999999999999999
 
                             Thread.Sleep(2000) ' задержка до следующей проверки
 

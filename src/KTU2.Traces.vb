@@ -46,15 +46,15 @@ Partial Public Class KTU2
     End Sub
 
     Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click
-        Dim Shellfun As String
-        Dim b As Short
+        Dim command As String
+        Dim polls As Short
         ' avp.com is started by a relative name, so the working directory must be the product
         ' folder first.
         ChDir(ProductRoot)
-        Dim Shell_ As String = ComboBox3.SelectedItem
-        Shellfun = "avp.com trace ON file " + Shell_
+        Dim level As String = ComboBox3.SelectedItem
+        command = "avp.com trace ON file " + level
         On Error GoTo er2
-        a = Shell(Shellfun, AppWinStyle.Hide)
+        a = Shell(command, AppWinStyle.Hide)
         ' Shell returns the process id, so 0 means avp.com did not start. A missing file raises an
         ' error and goes to er2.
         If a = 0 Then
@@ -64,17 +64,17 @@ Partial Public Class KTU2
         ToolStripProgressBar1.Visible = True
         ToolStripProgressBar1.Step = 1
         ' This sentinel means no size limit, so starting tracing here drops any earlier size rule.
-        auto_turn_off_2 = 999999999999999999
+        turn_off_megabytes = 999999999999999999
         SizeToTurnOff = 999999999999999999
         ' Polls the registry flag up to 101 times at 50 ms, about 5 s, before reporting that
         ' tracing did not start.
         Do
             traces_flag = TracesFile.GetValue("TraceFileEnable")
             If traces_flag Then GoTo cont
-            b = b + 1
+            polls = polls + 1
             Thread.Sleep(50) : ToolStripProgressBar1.PerformStep()
-        Loop While b <= 100
-        b = 0
+        Loop While polls <= 100
+        polls = 0
         MessageBox.Show(error_traces_on, ktu, MessageBoxButtons.OK, MessageBoxIcon.Error)
         GoTo cont2
 cont:
@@ -92,11 +92,11 @@ cont:
         Else
             FileOpen(1, ktu_root & "\logs.txt", OpenMode.Output)
         End If
-        RichTextBox1.AppendText("***********************" & vbCr & logs_on & " " & Shell_ & " " & logs_on2 & vbCr & CStr(Date.Now) & vbCr & vbCr)
-        WriteLine(1, logs_on & " " & Shell_ & " " & logs_on2 & vbCr & CStr(Date.Now) & vbCr & vbCr)
+        RichTextBox1.AppendText("***********************" & vbCr & logs_on & " " & level & " " & logs_on2 & vbCr & CStr(Date.Now) & vbCr & vbCr)
+        WriteLine(1, logs_on & " " & level & " " & logs_on2 & vbCr & CStr(Date.Now) & vbCr & vbCr)
         FileClose(1)
         write_to_file = 0
-        MessageBox.Show(logs_on & " " & Shell_ & " " & logs_on2, ktu, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MessageBox.Show(logs_on & " " & level & " " & logs_on2, ktu, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Label58.Text = TraceFileEnable1 : Label58.ForeColor = Color.Red
         GoTo cont2
 er2:
@@ -108,26 +108,24 @@ cont2:
     End Sub
 
     Private Sub Label104_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label104.Click
-        On Error GoTo Shell1
-        If (My.Computer.Info.OSFullName & vbCrLf & "Version " & My.Computer.Info.OSVersion).ToLower Like "*vista*" = True Then
-        End If
+        On Error GoTo report_not_running
         ' generation selects the settings page to open. 8 opens nothing, 7 opens SelfDefence and 6
         ' opens Service. Any other value, or an error creating the COM object, falls through to
         ' the prompt.
         If generation = 8 Then : Exit Sub : End If
         If generation = 7 Then
-            Dim idloader As Object
-            idloader = CreateObject("AVPGUI.Controller")
-            idloader.DoCommand("configure:SelfDefence")
+            Dim AvpController As Object
+            AvpController = CreateObject("AVPGUI.Controller")
+            AvpController.DoCommand("configure:SelfDefence")
             Exit Sub
         End If
         If generation = 6 Then
-            Dim idloader As Object
-            idloader = CreateObject("AVPGUI.Controller")
-            idloader.DoCommand("configure:Service")
+            Dim AvpController As Object
+            AvpController = CreateObject("AVPGUI.Controller")
+            AvpController.DoCommand("configure:Service")
             Exit Sub
         End If
-Shell1:
+report_not_running:
         Dim answer As Short
         answer = MessageBox.Show(AntivirusNotRunning1 & vbCr & AntivirusNotRunning2, ktu, MessageBoxButtons.YesNo, MessageBoxIcon.Error)
         ' Answering Yes starts avp.exe hidden.
@@ -141,8 +139,8 @@ Shell1:
     ''' tracing on, the extra 2.5 s sleep at the end makes one cycle about 5 s.
     ''' </summary>
     Private Sub traces_on()
-        Dim b, c, d, dmp As Short
-        dmp = 100
+        Dim alert_pass, balloon_pass, log_pass, balloon_interval As Short
+        balloon_interval = 100
         While True
             Thread.Sleep(2500)
             If Show_traces_MSG = 1 Then
@@ -150,18 +148,18 @@ Shell1:
                 If traces_flag = 1 Then
                     ComboBox4.Enabled = True : ComboBox5.Enabled = True
                     Button18.Size = New Size(60, 38)
-                    b = b + 1
-                    ' True only when b is a multiple of 12, so the sound and blink run on every
-                    ' 12th cycle while tracing is on. Each blink adds 6 s of sleep to that cycle.
-                    If b / 12 - Int(b / 12) = 0 Then
-                        b = 0
+                    alert_pass = alert_pass + 1
+                    ' True only when alert_pass is a multiple of 12, so the sound and blink run on
+                    ' every 12th cycle while tracing is on. Each blink adds 6 s of sleep to that cycle.
+                    If alert_pass / 12 - Int(alert_pass / 12) = 0 Then
+                        alert_pass = 0
                         If big1 = 0 Then
                             ' Sound plays only outside the tray and only with use_sound = 1. The
                             ' blink runs only when big1 = 0.
                             If tray = 0 Then
                                 If use_sound = 1 Then My.Computer.Audio.Play(ktu_root & "\skin\sound\pf_err.wav")
                             End If
-                            For oo As Short = 1 To 3
+                            For blink As Short = 1 To 3
                                 PictureBox2.Size = New Size(40, 40)
                                 Thread.Sleep(1000)
                                 PictureBox2.Size = New Size(35, 35)
@@ -169,9 +167,9 @@ Shell1:
                             Next
                         End If
                     End If
-                    tr = TracesFile.GetValue("TraceFileMaxLevel")
+                    trace_level = TracesFile.GetValue("TraceFileMaxLevel")
                     Label58.Text = TraceFileEnable1
-                    Label59.Text = TraceFileEnable3 + " " + tr
+                    Label59.Text = TraceFileEnable3 + " " + trace_level
 
                     Label58.ForeColor = Color.Red
                     Label59.ForeColor = Color.Red
@@ -182,20 +180,20 @@ Shell1:
                         If SizeToTurnOff > 99999999999 Then
                             Label111.Text = ""
                         Else
-                            Dim auto_turn_off_3 As String = SizeToTurnOff
-                            Label111.Text = TurnOffIfSizeMoreThat + " " + auto_turn_off_3 + " MB"
-                            ' Keeps auto_turn_off_2 in step with the size limit shown.
-                            auto_turn_off_2 = SizeToTurnOff
+                            Dim size_text As String = SizeToTurnOff
+                            Label111.Text = TurnOffIfSizeMoreThat + " " + size_text + " MB"
+                            ' Keeps turn_off_megabytes in step with the size limit shown.
+                            turn_off_megabytes = SizeToTurnOff
                         End If
                     End If
 
-                    Dim y, y2 As Short
-                    y = DateToTurnOff.Year
-                    y2 = Date.Now.Year
+                    Dim turn_off_year, this_year As Short
+                    turn_off_year = DateToTurnOff.Year
+                    this_year = Date.Now.Year
 
                     ' Only a DateToTurnOff in the current year counts as a scheduled turn-off. Any
                     ' other year, including an unset date, shows the always-on warning instead.
-                    If y - y2 = 0 Then
+                    If turn_off_year - this_year = 0 Then
                         Label111.Text = DateToTurnOff
                         Label109.Text = TracesWillBeOff1
                     Else
@@ -204,15 +202,15 @@ Shell1:
                         Label111.ForeColor = Color.Red
 
                         If tray = 1 Then
-                            c = c + 1
-                            ' The tray balloon fires every dmp cycles, and dmp grows by 3 after
-                            ' each balloon up to 1000, so warnings thin out. At about 5 s per
-                            ' cycle the first comes after about 500 s and the next after 103
-                            ' cycles.
-                            If c / dmp - Int(c / dmp) = 0 Then
-                                c = 0
-                                dmp = dmp + 3
-                                If dmp > 1000 Then dmp = 1000
+                            balloon_pass = balloon_pass + 1
+                            ' The tray balloon fires every balloon_interval cycles, and
+                            ' balloon_interval grows by 3 after each balloon up to 1000, so warnings
+                            ' thin out. At about 5 s per cycle the first comes after about 500 s and
+                            ' the next after 103 cycles.
+                            If balloon_pass / balloon_interval - Int(balloon_pass / balloon_interval) = 0 Then
+                                balloon_pass = 0
+                                balloon_interval = balloon_interval + 3
+                                If balloon_interval > 1000 Then balloon_interval = 1000
                                 If IO.File.Exists(ktu_root & "\logs.txt") Then
                                     Do While write_to_file = 1
                                         Thread.Sleep(1000)
@@ -231,9 +229,9 @@ Shell1:
                         Else
                             ' Outside the tray the warning is only logged, once every 30 cycles,
                             ' about 150 s.
-                            d = d + 1
-                            If d / 30 - Int(d / 30) = 0 Then
-                                d = 0
+                            log_pass = log_pass + 1
+                            If log_pass / 30 - Int(log_pass / 30) = 0 Then
+                                log_pass = 0
                                 If IO.File.Exists(ktu_root & "\logs.txt") Then
                                     Do While write_to_file = 1
                                         Thread.Sleep(1000)
@@ -286,13 +284,13 @@ Shell1:
     ''' shows.
     ''' </summary>
     Public Sub dmp_files_tooltip()
-        Dim a As String = dmp_files
-        Dim b As Short
-        For b = 1 To array_size2
-            a = a + file_names2(b - 1) + Chr(13)
+        Dim tooltip_text As String = dmp_files
+        Dim i As Short
+        For i = 1 To array_size2
+            tooltip_text = tooltip_text + file_names2(i - 1) + Chr(13)
         Next
-        ToolTip1.SetToolTip(Label108, a)
-        ToolTip1.SetToolTip(Label107, a)
+        ToolTip1.SetToolTip(Label108, tooltip_text)
+        ToolTip1.SetToolTip(Label107, tooltip_text)
 
         ToolTip1.ToolTipTitle = tooltip_help
         ToolTip1.ToolTipIcon = ToolTipIcon.Info
@@ -351,14 +349,14 @@ Shell1:
     End Sub
 
     Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button17.Click
-        Dim ShellFun As String
+        Dim command As String
         ChDir(ProductRoot)
-        ShellFun = "avp.com trace off"
+        command = "avp.com trace off"
         On Error GoTo er3
         ' The off command runs when a turn-off option is chosen or when an automatic turn-off is
         ' in progress (auto_traces_turn_off = 1).
         If RadioButton25.Checked = False Or auto_traces_turn_off = 1 Then
-            a = Shell(ShellFun, AppWinStyle.Hide)
+            a = Shell(command, AppWinStyle.Hide)
             If a = 0 Then GoTo er3
             Thread.Sleep(2000)
             Label111.Text = ""
@@ -408,53 +406,53 @@ cont2:
     End Sub
 
     Private Sub Button18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button18.Click
-        auto_turn_off = ComboBox4.SelectedIndex
-        If auto_turn_off > 1 Then
-            auto_turn_off_2 = 999999999999999999
+        turn_off_time_choice = ComboBox4.SelectedIndex
+        If turn_off_time_choice > 1 Then
+            turn_off_megabytes = 999999999999999999
         End If
         ' Maps the ComboBox4 index to seconds. 0 or no selection gives 31536000 (365 days), the
         ' no-time-limit value. 1 is 30 min, 2 to 6 are 1, 2, 3, 5 and 10 hours, and 7 is 24 hours.
-        If auto_turn_off < 1 Then auto_turn_off_1 = 31536000
-        If auto_turn_off = 1 Then auto_turn_off_1 = 1800
-        If auto_turn_off = 2 Then auto_turn_off_1 = 60 * 60
-        If auto_turn_off = 3 Then auto_turn_off_1 = 60 * 60 * 2
-        If auto_turn_off = 4 Then auto_turn_off_1 = 60 * 60 * 3
-        If auto_turn_off = 5 Then auto_turn_off_1 = 60 * 60 * 5
-        If auto_turn_off = 6 Then auto_turn_off_1 = 60 * 60 * 10
-        If auto_turn_off = 7 Then auto_turn_off_1 = 86400
+        If turn_off_time_choice < 1 Then turn_off_seconds = 31536000
+        If turn_off_time_choice = 1 Then turn_off_seconds = 1800
+        If turn_off_time_choice = 2 Then turn_off_seconds = 60 * 60
+        If turn_off_time_choice = 3 Then turn_off_seconds = 60 * 60 * 2
+        If turn_off_time_choice = 4 Then turn_off_seconds = 60 * 60 * 3
+        If turn_off_time_choice = 5 Then turn_off_seconds = 60 * 60 * 5
+        If turn_off_time_choice = 6 Then turn_off_seconds = 60 * 60 * 10
+        If turn_off_time_choice = 7 Then turn_off_seconds = 86400
         DateNow = Date.Now
-        DateToTurnOff = DateNow.AddSeconds(auto_turn_off_1)
+        DateToTurnOff = DateNow.AddSeconds(turn_off_seconds)
         ' A time limit is stored as the absolute turn-off moment, and no limit stores an empty
         ' string. For example, index 2 chosen at 10:00 stores 11:00.
-        If Not auto_turn_off_1 = 31536000 Then
+        If Not turn_off_seconds = 31536000 Then
             RunIfTaskSkiped1_.SetValue("DateToTurnOff", DateToTurnOff)
         Else
             RunIfTaskSkiped1_.SetValue("DateToTurnOff", "")
             Label111.Text = ""
         End If
 
-        auto_turn_off1 = ComboBox5.SelectedIndex
-        If auto_turn_off1 > 1 Then
-            auto_turn_off_1 = 31536000
+        turn_off_size_choice = ComboBox5.SelectedIndex
+        If turn_off_size_choice > 1 Then
+            turn_off_seconds = 31536000
         End If
         ' Maps the ComboBox5 index to MB: 1 to 8 give 30, 50, 100, 150, 200, 300, 500 and 1000. 0
         ' or no selection gives the no-limit sentinel, stored as an empty string. An index above 8
         ' keeps the previous value.
-        If auto_turn_off1 < 1 Then auto_turn_off_2 = 999999999999999999
-        If auto_turn_off1 = 1 Then auto_turn_off_2 = 30
-        If auto_turn_off1 = 2 Then auto_turn_off_2 = 50
-        If auto_turn_off1 = 3 Then auto_turn_off_2 = 100
-        If auto_turn_off1 = 4 Then auto_turn_off_2 = 150
-        If auto_turn_off1 = 5 Then auto_turn_off_2 = 200
-        If auto_turn_off1 = 6 Then auto_turn_off_2 = 300
-        If auto_turn_off1 = 7 Then auto_turn_off_2 = 500
-        If auto_turn_off1 = 8 Then auto_turn_off_2 = 1000
-        SizeToTurnOff = auto_turn_off_2
+        If turn_off_size_choice < 1 Then turn_off_megabytes = 999999999999999999
+        If turn_off_size_choice = 1 Then turn_off_megabytes = 30
+        If turn_off_size_choice = 2 Then turn_off_megabytes = 50
+        If turn_off_size_choice = 3 Then turn_off_megabytes = 100
+        If turn_off_size_choice = 4 Then turn_off_megabytes = 150
+        If turn_off_size_choice = 5 Then turn_off_megabytes = 200
+        If turn_off_size_choice = 6 Then turn_off_megabytes = 300
+        If turn_off_size_choice = 7 Then turn_off_megabytes = 500
+        If turn_off_size_choice = 8 Then turn_off_megabytes = 1000
+        SizeToTurnOff = turn_off_megabytes
 
         Label109.Text = TracesWillBeOff1
         Label111.Text = ComboBox5.SelectedItem
-        If Not auto_turn_off_2 = 999999999999999999 Then
-            RunIfTaskSkiped1_.SetValue("SizeToTurnOff", auto_turn_off_2)
+        If Not turn_off_megabytes = 999999999999999999 Then
+            RunIfTaskSkiped1_.SetValue("SizeToTurnOff", turn_off_megabytes)
         Else
             RunIfTaskSkiped1_.SetValue("SizeToTurnOff", "")
             Label111.Text = ""

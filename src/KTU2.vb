@@ -153,10 +153,10 @@ Partial Public Class KTU2
     Public index As Double
     Public vista As Byte
     ''' <summary>
-    ''' The continuation keeps this as one declaration. tr is a String, while traces_flag and
-    ''' old_kis both take the trailing As Byte.
+    ''' The continuation keeps this as one declaration. trace_level is a String, while traces_flag
+    ''' and old_kis both take the trailing As Byte.
     ''' </summary>
-    Public tr As String, _
+    Public trace_level As String, _
      traces_flag, old_kis As Byte
     Dim FullName As String
     Dim ShortName As String
@@ -318,17 +318,17 @@ Partial Public Class KTU2
     ''' A Single keeps about seven significant digits, so not every whole number above 16,777,216
     ''' can be stored exactly. For example, 16,777,217 is held as 16,777,216.
     ''' </summary>
-    Public auto_turn_off As Single
-    Public auto_turn_off1 As Long
+    Public turn_off_time_choice As Single
+    Public turn_off_size_choice As Long
     ''' <summary>
     ''' A Long is 64-bit, so a total size above the Integer limit of 2,147,483,647 bytes still fits.
     ''' </summary>
     Public traces_auto_turn_off_files_size As Long
     ''' <summary>
-    ''' This field is Shared, while auto_turn_off1 above is per instance, and the two names differ
-    ''' only by the underscore. Assigning one never changes the other.
+    ''' This field is Shared, while turn_off_time_choice and turn_off_size_choice above are per
+    ''' instance.
     ''' </summary>
-    Public Shared auto_turn_off_1 As Long
+    Public Shared turn_off_seconds As Long
     Public DateNow As Date
     Public DateToTurnOff As Date
     Public SizeToTurnOff As Long
