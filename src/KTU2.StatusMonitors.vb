@@ -270,56 +270,56 @@ tray_check:
 	' Any failing statement, such as a missing TraceRoot folder or an unreadable dump, is skipped
 	' and the loop carries on.
 	On Error Resume Next
-	Dim avp_dt As Double = 10, avp_timer As Short = 7000, big7 As Double, big2 As Short
+	Dim balloon_pass As Double = 10, poll_interval As Short = 7000, dump_size As Double, alert_pass As Short
 10:
 		Do Until Me.Width =  703
 			' The first wait is 7 s. After any pass with no dumps, every later wait is 3 s.
-			Thread.Sleep(avp_timer)
+			Thread.Sleep(poll_interval)
 			file_names2 = Directory.GetFiles(TraceRoot, "*.dmp")
 			array_size2 = file_names2.Length
 			If array_size2 = 0 Then 
 				Label108.Text =  ""
 				Label107.Text =  ""
-				avp_timer =  3000
+				poll_interval =  3000
 				GoTo 10
 			End If
-			' big7 is declared outside the loop and is never reset, so each pass adds onto the
+			' dump_size is declared outside the loop and is never reset, so each pass adds onto the
 			' previous total.
-			For c As Short = 1 To array_size2
-				big7 += FileLen(file_names2(c - 1))
+			For i As Short = 1 To array_size2
+				dump_size += FileLen(file_names2(i - 1))
 			Next
 			' Bytes become megabytes. Above 1024 MB the value is shown in gigabytes, truncated to
 			' two decimals: 1536 MB shows as 1.5 Gb, and 5.678 MB shows as 5.67 Mb.
-			big7 = big7 / 1024/ 1024
-			Dim big8 As Byte
-			If big7 > 1024 Then
-				big8 = 1
-				big7 = big7 / 1024
-				big7 = Int(big7 * 100) / 100
+			dump_size = dump_size / 1024/ 1024
+			Dim in_gb As Byte
+			If dump_size > 1024 Then
+				in_gb = 1
+				dump_size = dump_size / 1024
+				dump_size = Int(dump_size * 100) / 100
 			Else
-				big7 = Int(big7 * 100) / 100
-				big8 = 0
+				dump_size = Int(dump_size * 100) / 100
+				in_gb = 0
 			End If
-			Dim bigger As String = big7
+			Dim size_text As String = dump_size
 			Label108.Text =  AntivirusFail1
-			If big8 = 0 Then
-				Label107.Text =  AntivirusFail2 & " " & bigger & " " & "Mb"
+			If in_gb = 0 Then
+				Label107.Text =  AntivirusFail2 & " " & size_text & " " & "Mb"
 			Else
-				Label107.Text =  AntivirusFail2 & " " & bigger & " " & "Gb"
+				Label107.Text =  AntivirusFail2 & " " & size_text & " " & "Gb"
 			End If
 			Label108.ForeColor =  Color.Red
 			Label107.ForeColor =  Color.Red
-			big2 += 1
+			alert_pass += 1
 			If tray = 0 Then
 				' Alerts on every second pass, and only while the window is not in the tray and
 				' big1 is 0.
-				If big2 / 2 - Int(big2 / 2) = 0 Then
-					big2 = 0
+				If alert_pass / 2 - Int(alert_pass / 2) = 0 Then
+					alert_pass = 0
 					If big1 = 0 And tray = 0 Then 
 						If use_sound = 1 Then My.Computer.Audio.Play(ktu_root & "\skin\sound\pf_err.wav")
 						' Pulses the icon three times between 40 and 35 px. This blocks the thread
 						' for 6 s.
-						For a as short = 1 To 3
+						For blink as short = 1 To 3
 							PictureBox2.Size  =  New Size(40, 40)
 							Thread.Sleep(1000)
 							PictureBox2.Size  =  New Size(35, 35)
@@ -329,15 +329,15 @@ tray_check:
 				End If
 			End If
 			If tray = 1 Then
-				avp_dt += 1
-				' avp_dt starts at 10, so the first balloon and log entry come after 691 passes
+				balloon_pass += 1
+				' balloon_pass starts at 10, so the first balloon and log entry come after 691 passes
 				' and then every 701 passes.
-				If avp_dt / 701 - Int(avp_dt / 701) = 0 Then
-					avp_dt = 0
-					If big8 = 0 Then
-						NotifyIcon1.ShowBalloonTip(1000, ktu, AntivirusFail1 & vbcr & AntivirusFail2 & " " & bigger & " " & "Mb", ToolTipIcon.Warning)
+				If balloon_pass / 701 - Int(balloon_pass / 701) = 0 Then
+					balloon_pass = 0
+					If in_gb = 0 Then
+						NotifyIcon1.ShowBalloonTip(1000, ktu, AntivirusFail1 & vbcr & AntivirusFail2 & " " & size_text & " " & "Mb", ToolTipIcon.Warning)
 					Else
-						NotifyIcon1.ShowBalloonTip(1000, ktu, AntivirusFail1 & vbcr & AntivirusFail2 & " " & bigger & " " & "Gb", ToolTipIcon.Warning)
+						NotifyIcon1.ShowBalloonTip(1000, ktu, AntivirusFail1 & vbcr & AntivirusFail2 & " " & size_text & " " & "Gb", ToolTipIcon.Warning)
 					End If
 					Do Until write_to_file <> 1
 						Thread.Sleep(1000)
@@ -348,12 +348,12 @@ tray_check:
 					Else
 						FileOpen(1, ktu_root & "\logs.txt", OpenMode.Output)
 					End If
-					If big8 = 0 Then
-						RichTextBox1.AppendText("***********************" & vbcr & AntivirusFail1 & vbcr & AntivirusFail2 & " " & bigger & " " & "Mb" & vbcr & DateTime.Now & vbcr & vbcr)
-						WriteLine(1, AntivirusFail1 & vbcr & AntivirusFail2 & " " & bigger & " " & "Mb" & vbcr & DateTime.Now & vbcr & vbcr)
+					If in_gb = 0 Then
+						RichTextBox1.AppendText("***********************" & vbcr & AntivirusFail1 & vbcr & AntivirusFail2 & " " & size_text & " " & "Mb" & vbcr & DateTime.Now & vbcr & vbcr)
+						WriteLine(1, AntivirusFail1 & vbcr & AntivirusFail2 & " " & size_text & " " & "Mb" & vbcr & DateTime.Now & vbcr & vbcr)
 					Else
-						RichTextBox1.AppendText("***********************" & vbcr & AntivirusFail1 & vbcr & AntivirusFail2 & " " & bigger & " " & "Gb" & vbcr & DateTime.Now & vbcr & vbcr)
-						WriteLine(1, AntivirusFail1 & vbcr & AntivirusFail2 & " " & bigger & " " & "Gb" & vbcr & DateTime.Now & vbcr & vbcr)
+						RichTextBox1.AppendText("***********************" & vbcr & AntivirusFail1 & vbcr & AntivirusFail2 & " " & size_text & " " & "Gb" & vbcr & DateTime.Now & vbcr & vbcr)
+						WriteLine(1, AntivirusFail1 & vbcr & AntivirusFail2 & " " & size_text & " " & "Gb" & vbcr & DateTime.Now & vbcr & vbcr)
 					End If
 					FileClose(1)
 					write_to_file = 0
