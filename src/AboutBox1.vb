@@ -45,10 +45,6 @@ Public NotInheritable Class AboutBox1
         If KTU2.use_animation = 1 Then
 
             Dim a As Short
-            Dim b As Double
-
-            b = 1
-
             For a = 1 To 50
                 ' 50 steps of 0.02 move each window by 1.0 in total, so KTU2 rises as this form
                 ' fades.
@@ -88,10 +84,6 @@ Public NotInheritable Class AboutBox1
         If closing_ <> 1 Then
             Opacity = 1
             Dim a As Short
-            Dim b As Double
-
-            b = 1
-
             ' 45 steps of 0.02 from 1 end near 0.1 after about 450 ms.
             For a = 1 To 45
                 Opacity = Opacity - 0.02

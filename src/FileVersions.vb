@@ -3,10 +3,8 @@ Public Class FileVersions
     Private Sub FileVersions_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         ' Height and Width include borders and title bar, so the margins keep the box inside the
         ' client area.
-        Dim MyHeight As Int16 = Me.Height
-        Dim MyWidth As Int16 = Me.Width
-        Me.RichTextBox1.Height = MyHeight - 100
-        Me.RichTextBox1.Width = MyWidth - 15
+        Me.RichTextBox1.Height = Me.Height - 100
+        Me.RichTextBox1.Width = Me.Width - 15
 
     End Sub
 

@@ -64,7 +64,6 @@ Partial Public Class KTU2
             bit64 = 0
         End If
 
-        Dim os = Environment.OSVersion
         Label38.Text = My.Computer.Info.OSFullName & Chr(13) & Chr(10) & "Version " & My.Computer.Info.OSVersion
         Label38.Location = New Point(5, 487)
         Label50.Location = New Point(5, 512)
@@ -206,8 +205,6 @@ Partial Public Class KTU2
         Label19.Location = New Point(3, CType((325 * k), Integer))
         Label20.Location = New Point(3, CType((345 * k), Integer))
         Label21.Location = New Point(3, CType((365 * k), Integer))
-
-        Dim userFolder = CurDir()
 
         ComboBox3.Location = New Point(6, 156)
 

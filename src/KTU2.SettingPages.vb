@@ -246,8 +246,6 @@ Partial Public Class KTU2
         If x < 703 Then
             x = x + 300
             big1 = 1
-            If tray = 1 Then
-            End If
         Else
             If tray <> 1 Then
                 x = x - 300
@@ -278,7 +276,6 @@ Partial Public Class KTU2
     End Sub
     Public Sub about_()
         If use_animation <> 0 Then
-            Dim y As Double = 1
             Dim x1 As Short = 1
             ' 25 steps of 0.04 take the opacity from 1 down to 0 before the About box opens.
             Do
@@ -288,7 +285,6 @@ Partial Public Class KTU2
             Loop While x1 <= 25
         End If
         AboutBox1.ShowDialog()
-        Dim y1 As Double = 1
     End Sub
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         ' Any failure, such as AVPGUI.Controller not being creatable, jumps to the "not running"

@@ -136,14 +136,8 @@ end1:
     End Sub
 
     Private Sub Parser_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        Dim Form_height As Int16
-        Dim Form_width As Int16
-
-
-        Form_height = Me.Height
-        Form_width = Me.Width
-        RichTextBox1.Height = Form_height - 100
-        RichTextBox1.Width = Form_width - 15
+        RichTextBox1.Height = Me.Height - 100
+        RichTextBox1.Width = Me.Width - 15
 
 
     End Sub
