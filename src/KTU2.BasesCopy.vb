@@ -591,14 +591,14 @@ L0:
         Button22.Enabled = False
         Thread.Sleep(100)
 
-        Dim oThready As New Thread(AddressOf DoWork_performance)
-        oThready.Start()
+        Dim oThread As New Thread(AddressOf DoWork_performance)
+        oThread.Start()
 
-        Dim oThready_ As New Thread(AddressOf DoWork_performance2)
-        oThready_.Start()
+        Dim oThread_2 As New Thread(AddressOf DoWork_performance2)
+        oThread_2.Start()
 
-        Dim oThready_3 As New Thread(AddressOf DoWork_performance3)
-        oThready_3.Start()
+        Dim oThread_3 As New Thread(AddressOf DoWork_performance3)
+        oThread_3.Start()
 
         Dim oThread_4 As New Thread(AddressOf DoWork_performance4)
         oThread_4.Start()

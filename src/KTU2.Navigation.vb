@@ -212,7 +212,7 @@ Partial Public Class KTU2
     Private Sub Label11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label11.Click
         ' Used as a flag: 0 means the option applies, and 1 hides the controls and flashes the
         ' notice. It is 0 only when generation is 8 or 9 and ProductType_ is "kis".
-        Dim a33 As Byte
+        Dim unavailable As Byte
         Button9.Location = New Point(200, 188)
         GroupBox9.Visible = True
         GroupBox3.Visible = False
@@ -232,7 +232,7 @@ Partial Public Class KTU2
         Label10.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(204, Byte))
         If generation = 8 Or generation = 9 Then
             If ProductType_ = "kis" Then
-                a33 = 0
+                unavailable = 0
                 ' Or does not short-circuit, so GetValue may be called three times here.
                 If Scan_Vulnerabilities.GetValue("ScanObjects") = "%ProgramFiles%" Or Scan_Vulnerabilities.GetValue("ScanObjects") = "%WinDir%" Or Scan_Vulnerabilities.GetValue("ScanObjects") = "%SystemDrive%" Then
                     ComboBox6.SelectedItem = Scan_Vulnerabilities.GetValue("ScanObjects")
@@ -245,14 +245,14 @@ Partial Public Class KTU2
                     Label46.Text = Scan_Vulnerabilities.GetValue("ScanObjects")
                 End If
             Else
-                a33 = 1
+                unavailable = 1
                 Label46.Visible = False
             End If
         Else
-            a33 = 1
+            unavailable = 1
             Label46.Visible = False
         End If
-        If a33 = 1 Then
+        If unavailable = 1 Then
             Button9.Visible = False
             ComboBox6.Visible = False
             Label34.Text = unselectable1

@@ -288,13 +288,13 @@ Public Class Option_
         ' The dialog result is ignored; after a cancel SelectedPath still holds the preset folder,
         ' so the value stays the same.
         FolderBrowserDialog1.ShowDialog()
-        Dim path__ As String = FolderBrowserDialog1.SelectedPath
+        Dim folder_path As String = FolderBrowserDialog1.SelectedPath
         ' An empty path keeps the previous folder; the choice reaches the registry only when OK is
         ' pressed.
-        If path__ = "" Then
+        If folder_path = "" Then
         Else
-            KTU2.planed_bases_copy_folder = path__
-            LinkLabel1.Text = path__
+            KTU2.planed_bases_copy_folder = folder_path
+            LinkLabel1.Text = folder_path
         End If
     End Sub
     Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
