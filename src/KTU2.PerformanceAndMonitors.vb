@@ -639,21 +639,20 @@ Partial Public Class KTU2
         If generation = 0 Then Exit Sub
         If generation < 8 Then Exit Sub
 
-        Dim last As String
-        Dim SOFTWARE1 As RegistryKey
-        Dim last_msb As Long
-        Dim version_update As String
-        Dim version_update1 As RegistryKey
+        Dim stored_count_text As String
+        Dim update_marks As RegistryKey
+        Dim stored_count As Long
+        Dim count_text As String
+        Dim rollback_marks As RegistryKey
         Dim av_sig_text1 As String
         Dim fileNum As Short
         ' Opened with write access because the baselines are stored back with SetValue.
-        SOFTWARE1 = Registry.LocalMachine.OpenSubKey("SOFTWARE\KTU", True)
-        version_update1 = Registry.LocalMachine.OpenSubKey("SOFTWARE\KTU", True)
-        Dim rollback_time, rollback_msb As Long
+        update_marks = Registry.LocalMachine.OpenSubKey("SOFTWARE\KTU", True)
+        rollback_marks = Registry.LocalMachine.OpenSubKey("SOFTWARE\KTU", True)
+        Dim first_rollback, stored_rollback As Long
 
-        Dim ss1 As String = ""
-        Dim ss2 As String = ""
-        rollback_time = rollback_KIS.GetValue("lastCompleted")
+        Dim stat_line As String = ""
+        first_rollback = rollback_KIS.GetValue("lastCompleted")
 
         On Error Resume Next
 
@@ -662,45 +661,45 @@ Partial Public Class KTU2
 
             Thread.Sleep(3000)
 
-            Dim last_AV_Update, msb As Long
+            Dim last_AV_Update, stored_update As Long
             last_AV_Update = data.GetValue("LastSuccessfulUpdate")
-            msb = SOFTWARE1.GetValue("LastSuccessfulUpdate_last_time")
-            rollback_msb = version_update1.GetValue("rollback")
+            stored_update = update_marks.GetValue("LastSuccessfulUpdate_last_time")
+            stored_rollback = rollback_marks.GetValue("rollback")
 
 
             ' On first run, the current values become the baseline, so starting up does not report
             ' an update.
-            If rollback_msb = 0 Then
-                rollback_msb = rollback_time
-                version_update1.SetValue("rollback", rollback_time)
+            If stored_rollback = 0 Then
+                stored_rollback = first_rollback
+                rollback_marks.SetValue("rollback", first_rollback)
             End If
-            Dim rollback_time1 As Long
-            rollback_time1 = rollback_KIS.GetValue("lastCompleted")
+            Dim last_rollback As Long
+            last_rollback = rollback_KIS.GetValue("lastCompleted")
 
 
 
-            If msb = 0 Then
-                SOFTWARE1.SetValue("LastSuccessfulUpdate_last_time", last_AV_Update)
+            If stored_update = 0 Then
+                update_marks.SetValue("LastSuccessfulUpdate_last_time", last_AV_Update)
 
-                msb = last_AV_Update
+                stored_update = last_AV_Update
             End If
 
-            If rollback_time1 <> rollback_msb Then
+            If last_rollback <> stored_rollback Then
 
-                version_update1.SetValue("rollback_last_time", rollback_time1)
+                rollback_marks.SetValue("rollback_last_time", last_rollback)
                 rollback_done = 1
-                version_update1.SetValue("rollback", rollback_time1)
+                rollback_marks.SetValue("rollback", last_rollback)
             End If
 
             ' The difference is used as a Boolean: any nonzero gap between the stored and current
             ' update time, or a changed rollback time, triggers a report.
-            If (msb - last_AV_Update) Or Not (rollback_time1 - rollback_msb) = 0 Then
-                SOFTWARE1.SetValue("LastSuccessfulUpdate_last_time", last_AV_Update)
+            If (stored_update - last_AV_Update) Or Not (last_rollback - stored_rollback) = 0 Then
+                update_marks.SetValue("LastSuccessfulUpdate_last_time", last_AV_Update)
                 AV_update_done = 1
                 ' delta2 holds the base count from the previous report. It is read before being
                 ' overwritten below.
-                last_msb = SOFTWARE1.GetValue("delta2")
-                last = last_msb
+                stored_count = update_marks.GetValue("delta2")
+                stored_count_text = stored_count
                 fileNum = FreeFile()
 
                 If generation = 8 Or generation = 9 Then
@@ -708,24 +707,24 @@ Partial Public Class KTU2
                 Else
                     FileOpen(fileNum, DataRoot + "\Bases\stat\kdb.stt", OpenMode.Input)
                 End If
-                Input(fileNum, ss1)
+                Input(fileNum, stat_line)
 
                 FileClose(fileNum)
                 Dim pos As Short
-                pos = InStr(ss1, ";")
+                pos = InStr(stat_line, ";")
 
                 ' The stat file's first field, before ";", is the base count. With delta2 = 1200
                 ' and a line "1250;..." the delta is 50.
-                q_bases2 = Mid(ss1, 1, pos - 1)
-                version_update = q_bases2
+                q_bases2 = Mid(stat_line, 1, pos - 1)
+                count_text = q_bases2
 
-                Dim difference_msb As String
+                Dim count_difference As String
 
-                difference_msb = (q_bases2 - last_msb)
+                count_difference = (q_bases2 - stored_count)
 
-                av_sig_text1 = update_done + Chr(13) + Chr(13) + BasesBeforeUpdate1 + " " + last + Chr(13) + BasesAfterUpdate1 + " " + version_update + Chr(13) + BasesDelta1 + " " + difference_msb
+                av_sig_text1 = update_done + Chr(13) + Chr(13) + BasesBeforeUpdate1 + " " + stored_count_text + Chr(13) + BasesAfterUpdate1 + " " + count_text + Chr(13) + BasesDelta1 + " " + count_difference
 
-                If Not difference_msb = 0 Then
+                If Not count_difference = 0 Then
 
                     ' Bases are copied only when the count changed and both copy options are set.
                     If copy_av_signat = 1 Then
@@ -734,27 +733,27 @@ Partial Public Class KTU2
                         End If
                     End If
                 End If
-                SOFTWARE1.SetValue("delta2", q_bases2)
+                update_marks.SetValue("delta2", q_bases2)
 
-                Dim x As StreamReader
-                Dim ale As String
+                Dim update_config As StreamReader
+                Dim config_line As String
 
 
-                x = My.Computer.FileSystem.OpenTextFileReader(DataRoot + "\Data\updcfg.xml", Encoding.Default)
-                Do Until x.EndOfStream
+                update_config = My.Computer.FileSystem.OpenTextFileReader(DataRoot + "\Data\updcfg.xml", Encoding.Default)
+                Do Until update_config.EndOfStream
 
-                    ale = x.ReadLine
+                    config_line = update_config.ReadLine
 
                     ' Any line containing "beta", in any case, makes the report include the
                     ' beta-source note. The jump skips the normal report but still closes the
                     ' reader.
-                    If ale.ToLower Like "*beta*" Then
+                    If config_line.ToLower Like "*beta*" Then
 
                         NotifyIcon1.ShowBalloonTip(1000, "", av_sig_text1 + Chr(13) + Chr(13) + BetaSource1 + Chr(13) + BetaSource2 + Chr(13), ToolTipIcon.Info)
 
                         RichTextBox1.AppendText("***********************" + Chr(13) + av_sig_text1 + Chr(13) + Date.Now + Chr(13) + Chr(13))
 
-                        GoTo t_any
+                        GoTo close_config
 
                     End If
 
@@ -770,8 +769,8 @@ Partial Public Class KTU2
                     RichTextBox1.AppendText("***********************" + Chr(13) + av_sig_text1 + Chr(13) + Date.Now + Chr(13) + Chr(13))
 
                 End If
-t_any:
-                x.Close()
+close_config:
+                update_config.Close()
 
             Else
                 AV_update_done = 0
