@@ -294,48 +294,48 @@ Partial Public Class KTU2
     ''' signal.
     ''' </summary>
     Public Sub reports_()
-        Dim second_l, minute_l As Integer
+        Dim report_ticks, trace_ticks As Integer
         If generation = 0 Then Exit Sub
 
-        Dim second_interval, minute_interval As Short
-        Dim report1, root As String
-        Dim freespace_report, freespace_root As Double
-        Dim q1, q2 As DriveInfo
+        Dim report_interval, trace_interval As Short
+        Dim report_root, trace_root As String
+        Dim freespace_report, freespace_trace As Double
+        Dim report_drive, trace_drive As DriveInfo
         ' Counted in 3 s ticks. The first disk-space balloon comes after 5 ticks (15 s). Each
         ' later wait doubles (10, 20, 40 ...) up to 1200 ticks (one hour). The trace-file balloon
         ' starts at 12 ticks and caps at 1300.
-        second_interval = 5
-        minute_interval = 12
+        report_interval = 5
+        trace_interval = 12
         Do While Not Me.Width = 703
 
-            second_l += 1
-            minute_l += 1
+            report_ticks += 1
+            trace_ticks += 1
 
             Threading.Thread.Sleep(3000)
 
             ' The first three characters give the drive root, for example "C:\" from
             ' "C:\Users\...".
-            report1 = Mid(report, 1, 3)
-            root = Mid(TraceRoot, 1, 3)
+            report_root = Mid(report, 1, 3)
+            trace_root = Mid(TraceRoot, 1, 3)
             If generation = 6 Then
-                Dim z As Short
-                z = environment1.GetValue("Build")
+                Dim build_number As Short
+                build_number = environment1.GetValue("Build")
                 ' Product family 6 builds up to 411 keep traces on the product drive, so that
                 ' drive is checked instead, and old_kis records this.
-                If z <= 411 Then
-                    root = Mid(ProductRoot, 1, 3)
+                If build_number <= 411 Then
+                    trace_root = Mid(ProductRoot, 1, 3)
                     old_kis = 1
                 End If
             End If
 
-            q1 = My.Computer.FileSystem.GetDriveInfo(report1)
-            freespace_report = q1.TotalFreeSpace / 1024 / 1024 / 1024
+            report_drive = My.Computer.FileSystem.GetDriveInfo(report_root)
+            freespace_report = report_drive.TotalFreeSpace / 1024 / 1024 / 1024
 
-            q2 = My.Computer.FileSystem.GetDriveInfo(root)
-            freespace_root = q2.TotalFreeSpace / 1024 / 1024 / 1024
+            trace_drive = My.Computer.FileSystem.GetDriveInfo(trace_root)
+            freespace_trace = trace_drive.TotalFreeSpace / 1024 / 1024 / 1024
 
             ' Below 0.5 GiB free on the report drive or on the trace drive counts as low.
-            If freespace_report < 0.5 Or freespace_root < 0.5 Then
+            If freespace_report < 0.5 Or freespace_trace < 0.5 Then
 
                 Label30.Text = low_disk_space
 
@@ -349,30 +349,30 @@ Partial Public Class KTU2
 
                 End If
 
-                If second_l >= second_interval And freespace_report < 0.5 Then
+                If report_ticks >= report_interval And freespace_report < 0.5 Then
                     NotifyIcon1.ShowBalloonTip(1000, ktu, low_disk_space2 + Chr(13) + low_disk_space3, ToolTipIcon.Warning)
-                    second_interval *= 2
+                    report_interval *= 2
 
-                    If second_interval > 1200 Then
-                        second_interval = 1200
+                    If report_interval > 1200 Then
+                        report_interval = 1200
                     End If
 
-                    second_l = 0
+                    report_ticks = 0
 
                 End If
 
 
-                If TracesFile.GetValue("TraceFileEnable") <> 0 And freespace_root < 0.5 Then
+                If TracesFile.GetValue("TraceFileEnable") <> 0 And freespace_trace < 0.5 Then
 
-                    If minute_l >= minute_interval Then
+                    If trace_ticks >= trace_interval Then
                         NotifyIcon1.ShowBalloonTip(1000, ktu, low_disk_space2_2 + Chr(13) + low_disk_space3_2, ToolTipIcon.Warning)
-                        minute_interval *= 2
-                        If minute_interval > 1300 Then
-                            minute_interval = 1300
+                        trace_interval *= 2
+                        If trace_interval > 1300 Then
+                            trace_interval = 1300
                         End If
 
 
-                        minute_l = 0
+                        trace_ticks = 0
 
                     End If
 
