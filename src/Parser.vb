@@ -18,7 +18,6 @@ Public Class Parser
 
         Dim line1 As String
         Dim line_strout As String
-        Dim last_strout As String
         Dim j As Int16
         Do Until fileReader.EndOfStream
 
@@ -29,28 +28,24 @@ Public Class Parser
             If line1 Like "*Malware1*" Then
                 j = InStr(1, line1, "=")
                 line_strout = Mid(line1, j + 1, 300)
-                last_strout = line_strout
 
                 Me.ПоискВредоностныхПрограммToolStripMenuItem.Text = line_strout
             End If
             If line1 Like "*Uncompotable1*" Then
                 j = InStr(1, line1, "=")
                 line_strout = Mid(line1, j + 1, 300)
-                last_strout = line_strout
 
                 Me.НайтиНесовсместимыйСофтToolStripMenuItem.Text = line_strout
             End If
             If line1 Like "*Open1*" Then
                 j = InStr(1, line1, "=")
                 line_strout = Mid(line1, j + 1, 300)
-                last_strout = line_strout
 
                 Me.ОткрытьToolStripMenuItem.Text = line_strout
             End If
             If line1 Like "*Exit1*" Then
                 j = InStr(1, line1, "=")
                 line_strout = Mid(line1, j + 1, 300)
-                last_strout = line_strout
 
                 Me.ВыходToolStripMenuItem.Text = line_strout
             End If
@@ -58,7 +53,6 @@ Public Class Parser
             If line1 Like "*File1*" Then
                 j = InStr(1, line1, "=")
                 line_strout = Mid(line1, j + 1, 300)
-                last_strout = line_strout
 
                 Me.ФайлToolStripMenuItem.Text = line_strout
             End If
@@ -66,7 +60,6 @@ Public Class Parser
             If line1 Like "*Run1*" Then
                 j = InStr(1, line1, "=")
                 line_strout = Mid(line1, j + 1, 300)
-                last_strout = line_strout
 
                 Me.ВыполнитьToolStripMenuItem.Text = line_strout
             End If
@@ -74,7 +67,6 @@ Public Class Parser
             If line1 Like "*Found)_Nothing1*" Then
                 j = InStr(1, line1, "=")
                 line_strout = Mid(line1, j + 1, 300)
-                last_strout = line_strout
                 uncompatible_software1 = line_strout
             End If
         Loop
@@ -91,15 +83,15 @@ Public Class Parser
     Private Sub ПоискВредоностныхПрограммToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ПоискВредоностныхПрограммToolStripMenuItem.Click
 
 
-        Dim t4 As Object = New Threading.Thread(AddressOf DoWork4)
+        Dim report_thread As Object = New Threading.Thread(AddressOf show_report)
 
-        t4.ApartmentState = Threading.ApartmentState.STA
+        report_thread.ApartmentState = Threading.ApartmentState.STA
 
 
-        t4.Start()
+        report_thread.Start()
     End Sub
 
-    Sub DoWork4()
+    Sub show_report()
 
 
         ' The designer's default dialog FileName is "OpenFileDialog1", so that value is treated as
@@ -205,7 +197,6 @@ end1:
 
         ' Slots are filled from index 1 and index 0 stays unused, so the list file can hold at
         ' most 1000 names before the index overflows.
-        Dim strings1(1000) As String
         Dim strings2(1000) As String
         Dim strout As String
         strout = ""
@@ -238,8 +229,6 @@ RETURN1:
             If Not fileReader3.EndOfStream Then
                 line_to_last = fileReader3.ReadLine 'чтение файла по строкам
                 line1 = "*" + line_to_last + "*" 'вычисление данного условия
-                line_to_last = "*" + line_to_last + "*"
-                strings1(j) = line_to_last
                 strings2(j) = line1
 
 
