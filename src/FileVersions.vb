@@ -15,18 +15,16 @@ Public Class FileVersions
         Dim names_array As Array = System.IO.Directory.GetFiles(KTU2.ProductRoot, "avp.exe", System.IO.SearchOption.TopDirectoryOnly)
         quantity = names_array.Length
         Dim mytext As String
-        Dim file_name As Int16
         Dim x As Int16
         ' iterate
         Dim slash_pos As Int16
         Dim mylen As Int16
-        Dim label As Int16
-        ' With no match, label keeps its earlier value and the loop below runs zero times.
+        Dim name_length As Int16
+        ' With no match, name_length keeps its earlier value and the loop below runs zero times.
         If quantity > 0 Then
-            ' file_name is still 0 here, so the first match is measured.
-            mytext = names_array(file_name)
+            ' The first match is measured.
+            mytext = names_array(0)
 
-            mytext = mytext.ToString
             mytext = StrReverse(mytext)
             slash_pos = InStr(mytext, "\")
             mylen = Len(mytext)
@@ -35,14 +33,14 @@ Public Class FileVersions
             ' "C:\P\avp.exe", mylen is 12 and the reversed backslash sits at 8, so Mid starts at
             ' 12 - 8 + 2 = 6 and gives "avp.exe".
             mytext = Mid(mytext, (mylen - slash_pos) + 2, 100)
-            label = Len(mytext)
+            name_length = Len(mytext)
         End If
 
         For x = 1 To quantity
 
             ' Names of 11 characters or fewer get an extra tab so the version column lines up.
-            ' Label is measured on the first match only.
-            If label <= 11 Then
+            ' name_length is measured on the first match only.
+            If name_length <= 11 Then
                 RichTextBox1.AppendText(names_array(x - 1) + Chr(9) + Chr(9) + Chr(9) + Chr(9) + Chr(9))
 
             Else
@@ -56,23 +54,21 @@ Public Class FileVersions
         ' form an array
         names_array = System.IO.Directory.GetFiles(KTU2.ProductRoot, "avp.com", System.IO.SearchOption.TopDirectoryOnly)
         quantity = names_array.Length
-        file_name = 0
         ' iterate
         If quantity > 0 Then
-            mytext = names_array(file_name)
+            mytext = names_array(0)
 
-            mytext = mytext.ToString
             mytext = StrReverse(mytext)
             slash_pos = InStr(mytext, "\")
             mylen = Len(mytext)
             mytext = StrReverse(mytext)
             mytext = Mid(mytext, (mylen - slash_pos) + 2, 100)
-            label = Len(mytext)
+            name_length = Len(mytext)
         End If
 
         For x = 1 To quantity
 
-            If label <= 11 Then
+            If name_length <= 11 Then
                 RichTextBox1.AppendText(names_array(x - 1) + Chr(9) + Chr(9) + Chr(9) + Chr(9))
 
             Else
