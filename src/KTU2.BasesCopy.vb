@@ -650,12 +650,12 @@ L0:
     End Sub
 
     Private Sub PictureBox2_Click(sender As Object, e As EventArgs) Handles PictureBox2.Click
-        big_x()
+        toggle_side_panel()
     End Sub
 
     ''' <summary>
     ''' Toggles the height between y and 665, where KTU2_Resize shows the performance test,
-    ''' and turns the arrow the way big_x turns PictureBox2's.
+    ''' and turns the arrow the way toggle_side_panel turns PictureBox2's.
     ''' </summary>
     Private Sub PictureBox3_Click(sender As Object, e As EventArgs) Handles PictureBox3.Click
         If Me.Height = 665 Then

@@ -235,21 +235,21 @@ Partial Public Class KTU2
     End Sub
 
     Private Sub NotifyIcon1_BalloonTipClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles NotifyIcon1.BalloonTipClicked
-        big_x()
+        toggle_side_panel()
     End Sub
     ''' <summary>
     ''' Toggles the width between x and x + 300, using 703 as the threshold. For example, x = 700
-    ''' becomes 1000 with big1 = 1, and the next call brings it back to 700. While hidden (tray = 1)
-    ''' it only ever widens.
+    ''' becomes 1000 with side_panel_open = 1, and the next call brings it back to 700. While
+    ''' hidden (tray = 1) it only ever widens.
     ''' </summary>
-    Public Sub big_x()
+    Public Sub toggle_side_panel()
         If x < 703 Then
             x = x + 300
-            big1 = 1
+            side_panel_open = 1
         Else
             If tray <> 1 Then
                 x = x - 300
-                big1 = 0
+                side_panel_open = 0
             End If
         End If
         ' A wide form that is still hidden keeps its size, and the arrow image is not flipped.

@@ -312,10 +312,10 @@ tray_check:
 			alert_pass += 1
 			If tray = 0 Then
 				' Alerts on every second pass, and only while the window is not in the tray and
-				' big1 is 0.
+				' side_panel_open is 0.
 				If alert_pass / 2 - Int(alert_pass / 2) = 0 Then
 					alert_pass = 0
-					If big1 = 0 And tray = 0 Then 
+					If side_panel_open = 0 And tray = 0 Then 
 						If use_sound = 1 Then My.Computer.Audio.Play(ktu_root & "\skin\sound\pf_err.wav")
 						' Pulses the icon three times between 40 and 35 px. This blocks the thread
 						' for 6 s.

@@ -208,7 +208,7 @@ Partial Public Class KTU2
                     If alert_pass / 2 - Int(alert_pass / 2) = 0 Then
                         file_index = 0
 
-                        If big1 = 0 And tray = 0 Then
+                        If side_panel_open = 0 And tray = 0 Then
                             If use_sound = 1 Then My.Computer.Audio.Play(ktu_root & "\skin\sound\pf_err.wav")
 
                             For blink = 1 To 3

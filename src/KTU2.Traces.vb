@@ -153,9 +153,9 @@ report_not_running:
                     ' every 12th cycle while tracing is on. Each blink adds 6 s of sleep to that cycle.
                     If alert_pass / 12 - Int(alert_pass / 12) = 0 Then
                         alert_pass = 0
-                        If big1 = 0 Then
+                        If side_panel_open = 0 Then
                             ' Sound plays only outside the tray and only with use_sound = 1. The
-                            ' blink runs only when big1 = 0.
+                            ' blink runs only when side_panel_open = 0.
                             If tray = 0 Then
                                 If use_sound = 1 Then My.Computer.Audio.Play(ktu_root & "\skin\sound\pf_err.wav")
                             End If

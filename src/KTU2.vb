@@ -283,7 +283,7 @@ Partial Public Class KTU2
     Dim Custom_ComboBox6 As String
     Public Performance1 As String
     Public newThread_traces_ As Object
-    Public big1 As Byte
+    Public side_panel_open As Byte
     Public TraceRoot As String
     Public AntivirusFail1 As String
     Public AntivirusFail2 As String
