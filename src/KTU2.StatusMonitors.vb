@@ -197,8 +197,8 @@ skip:
 		Dim old_SP_setting As Byte = CByte(settings.GetValue("EnableSelfProtection"))
 		' BootMode 0 is a normal boot. In any safe mode, self-protection is shown as disabled once
 		' and no polling loop runs.
-		Dim bootmodee As Short = CInt(System.Windows.Forms.SystemInformation.BootMode)
-		Select Case bootmodee
+		Dim boot_mode As Short = System.Windows.Forms.SystemInformation.BootMode
+		Select Case boot_mode
 			Case 0
 				Do Until Me.Width = 703
 					If AV_installed <> 0 Then
@@ -249,10 +249,10 @@ tray_check:
 					If minimize_to_tray_on_startup=1 Then
 						' A local declared in a loop body without an initializer keeps its value
 						' between passes. The window is hidden only on the first pass.
-						Dim dowork_dt as long
+						Dim tray_pass as long
 						
-						dowork_dt += 1
-						If dowork_dt = 1 Then
+						tray_pass += 1
+						If tray_pass = 1 Then
 							' The window's own thread hides it: hidden from this one, Mono's X11 driver
 							' waits forever for the window to unmap.
 							Me.Invoke(New MethodInvoker(AddressOf Me.Hide))
